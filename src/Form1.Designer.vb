@@ -1,0 +1,60 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents 上オリフィス形状CmbBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents 下オリフィス径TxtBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents 下オリフィス形状CmbBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents 上オリフィス径TxtBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents 降雨強度種類CmbBox As System.Windows.Forms.ComboBox
+    Friend WithEvents 指数形式ChkBox As System.Windows.Forms.CheckBox
+    Friend WithEvents 新規ToolStrip As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 開くToolStrp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 保存ToolStrp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents プレビューToolStrp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 印刷ToolStrp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 計算ToolStrp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 終了ToolStrp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 集水面積GrdVw As System.Windows.Forms.DataGridView
+    Private WithEvents ShapeContainer1 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Private WithEvents LineShape1 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents ファイルToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 新規ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 開くToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 保存ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 別名で保存ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 印刷設定ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 印刷プレビューToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 印刷ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 終了ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 作成ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 計算開始ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ヘルプToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents バージョン情報ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ファイルToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 新規作成ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 開くToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 保存ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 別名で保存ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 印刷設定ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 印刷プレビューToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 印刷ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 終了ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 計算開始ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+
+End Class
