@@ -422,7 +422,7 @@ Partial Public Class Form1
                 If 放流特性計算(計算条件, 池形状Table.Rows.Count, 水位上昇NumBtn.Value) = True Then
                     '貯留量
                     If 貯留量計算(計算条件, 水位上昇NumBtn.Value, 水位許容誤差NumBtn.Value) = True Then
-                        許容放流量 = 計算条件.許容放流
+                        Module6.許容放流量 = 計算条件.許容放流
                         計算打切時間 = 計算条件.降雨条件.計算打切時間
                         '計算結果表示
                         WFrm.ShowDialog()

@@ -17,6 +17,7 @@ Partial Public Class Form1
     Private 池形状Row As System.Data.DataRow
 
     Private Filereadflg As Boolean   'Fileを読み込み中であるか否か
+    Private 池形状セル更新flg As Boolean
 
 #Region "計算"
     Private 計算flg As Boolean 'すでに計算されているか否かのflg
