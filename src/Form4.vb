@@ -15,19 +15,20 @@ Public Class Form4
 
         End If
 
-        Me.DialogResult = Windows.Forms.DialogResult.OK
+        OKorNO = 1
 
         Form1.OKkey = キーTxtBox.Text
 
-        OKorNO = 1
+        Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
     Private Sub お試しBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles お試しBtn.Click
 
-        ' Trial closes with No, since OKorNO is 2 here.
-        Me.DialogResult = Windows.Forms.DialogResult.No
-
+        ' Trial closes with No, since OKorNO is 2 here. OKorNO is set first, because setting
+        ' DialogResult can raise FormClosing at once.
         OKorNO = 2
+
+        Me.DialogResult = Windows.Forms.DialogResult.No
     End Sub
 
     Private Sub Form4_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
