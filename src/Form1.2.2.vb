@@ -299,7 +299,11 @@ Partial Public Class Form1
 
         集水Table.DefaultView.AllowDelete = False
 
+        ' Mono moves the current cell onto the new-row line when an empty bound table gets its first
+        ' row, which leaves a stray pending row in the view; the line is hidden while the row is added.
+        集水面積GrdVw.AllowUserToAddRows = False
         集水Row = 集水Table.NewRow: 集水Table.Rows.Add(集水Row)
+        集水面積GrdVw.AllowUserToAddRows = True
 
     End Sub
 

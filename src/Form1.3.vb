@@ -216,9 +216,12 @@ Partial Public Class Form1
         ' Array.Clear zeroes the entries and keeps the 100-entry length set in Form1_Load.
         Array.Clear(計算条件.集水面積, 0, 計算条件.集水面積.Length)
         '新しい「集水面積表」をデータセット「集水Table」に追加し、データソースプロパティを設定する
+        ' As in 集水面積DataGridIn, the new-row line is hidden while the emptied table gets its row.
+        集水面積GrdVw.AllowUserToAddRows = False
         集水Table.Clear()
         集水Row = 集水Table.NewRow()
         集水Table.Rows.Add(集水Row) 'データセットに行を追加
+        集水面積GrdVw.AllowUserToAddRows = True
         集水面積GrdVw.DataSource = 集水Table　　　　　 'データソースプロパティをデータセットテーブルに設定
         集水面積GrdVw(0, 0).Value = 1　　　　　　　  '最初の行「流域No」を1にする
         Σ面積Lbl.Text = vbNullString
@@ -249,9 +252,11 @@ Partial Public Class Form1
         ' Leaves the table with one empty row numbered 1, like the catchment table above.
         Array.Clear(計算条件.池形状, 0, 計算条件.池形状.Length)
         '新しい池形状をデータセット「池形状Table」に追加、「池形状GrdVw」にデータソースプロパティを設定する
+        池形状GrdVw.AllowUserToAddRows = False
         池形状Table.Clear()
         池形状Row = 池形状Table.NewRow()
         池形状Table.Rows.Add(池形状Row)　　           'データセットに行を追加
+        池形状GrdVw.AllowUserToAddRows = True
         池形状GrdVw.DataSource = 池形状Table　　　　 'データソースプロパティをデータセットテーブルに設定
         池形状GrdVw(0, 0).Value = 1　　　　　　　　　'最初の行「No」を1にする
         水位上昇NumBtn.Value = 10

@@ -67,8 +67,12 @@ Partial Public Class Form1
         池形状Table.DefaultView.AllowDelete = False
 
         '新しい行の追加
+        ' Mono moves the current cell onto the new-row line when an empty bound table gets its first
+        ' row, which leaves a stray pending row in the view; the line is hidden while the row is added.
+        池形状GrdVw.AllowUserToAddRows = False
         池形状Row = 池形状Table.NewRow
         池形状Table.Rows.Add(池形状Row)
+        池形状GrdVw.AllowUserToAddRows = True
     End Sub
     ''' <summary>
     ''' Returns True only when every check passes. Checks run in a fixed order and stop at the first

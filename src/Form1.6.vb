@@ -142,6 +142,8 @@ Partial Public Class Form1
 
         '//////////////////////////////////////////////////////////////////////////////////////
         i = 0
+        ' As in 集水面積DataGridIn, the new-row line is hidden while the emptied table is refilled.
+        集水面積GrdVw.AllowUserToAddRows = False
         集水Table.Clear()
         ' Loads at most 100 areas and stops at the first idx of 0. After the loop a blank row
         ' numbered Rows.Count + 1 is added for new input, so 3 loaded areas give a blank row
@@ -167,6 +169,7 @@ Partial Public Class Form1
         集水Row(0) = 集水Table.Rows.Count + 1
         集水Table.Rows.Add(集水Row)
         集水面積GrdVw.DataSource = 集水Table
+        集水面積GrdVw.AllowUserToAddRows = True
         '//////////////////////////////////////////////////////////////////////////////////////
         '//////////////////////////////////////////////////////////////////////////////////////
         上オリフィスChkBox.Checked = 計算条件.UperOriflg
@@ -215,6 +218,7 @@ Partial Public Class Form1
         '//////////////////////////////////////////////////////////////////////////////////////
         '//////////////////////////////////////////////////////////////////////////////////////
 
+        池形状GrdVw.AllowUserToAddRows = False
         池形状Table.Clear()
         i = 0
         ' Same end rule as the areas: stop at idx 0, then append one numbered blank row. The
@@ -233,6 +237,7 @@ Partial Public Class Form1
         池形状Row(0) = 池形状Table.Rows.Count + 1
         池形状Table.Rows.Add(池形状Row)
         池形状GrdVw.DataSource = 池形状Table
+        池形状GrdVw.AllowUserToAddRows = True
 
         池容量計算(池形状Table)
     End Sub
