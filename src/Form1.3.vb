@@ -216,13 +216,16 @@ Partial Public Class Form1
         ' Array.Clear zeroes the entries and keeps the 100-entry length set in Form1_Load.
         Array.Clear(計算条件.集水面積, 0, 計算条件.集水面積.Length)
         '新しい「集水面積表」をデータセット「集水Table」に追加し、データソースプロパティを設定する
-        ' As in 集水面積DataGridIn, the new-row line is hidden while the emptied table gets its row.
+        ' As in 集水面積DataGridIn, the new-row line is hidden while the emptied table gets its row, so
+        ' the current cell is then put on that row by hand; the No set below raises CellValueChanged,
+        ' which reads it.
         集水面積GrdVw.AllowUserToAddRows = False
         集水Table.Clear()
         集水Row = 集水Table.NewRow()
         集水Table.Rows.Add(集水Row) 'データセットに行を追加
         集水面積GrdVw.AllowUserToAddRows = True
         集水面積GrdVw.DataSource = 集水Table　　　　　 'データソースプロパティをデータセットテーブルに設定
+        集水面積GrdVw.CurrentCell = 集水面積GrdVw(0, 0)
         集水面積GrdVw(0, 0).Value = 1　　　　　　　  '最初の行「流域No」を1にする
         Σ面積Lbl.Text = vbNullString
         平均流出係数Lbl.Text = vbNullString
@@ -258,6 +261,7 @@ Partial Public Class Form1
         池形状Table.Rows.Add(池形状Row)　　           'データセットに行を追加
         池形状GrdVw.AllowUserToAddRows = True
         池形状GrdVw.DataSource = 池形状Table　　　　 'データソースプロパティをデータセットテーブルに設定
+        池形状GrdVw.CurrentCell = 池形状GrdVw(0, 0)
         池形状GrdVw(0, 0).Value = 1　　　　　　　　　'最初の行「No」を1にする
         水位上昇NumBtn.Value = 10
         水位許容誤差NumBtn.Value = 1
@@ -703,7 +707,7 @@ Partial Public Class Form1
         'テキストボックスに入力された値が数値かどうか調べる
         If IsNumeric(降雨強度式aTxtBox.Text) = False Then
             '数値でないときは、テキストボックスを空にする
-            降雨強度式aTxtBox.Text = vbNullString
+            降雨強度式aTxtBox.Text = ""
         End If
     End Sub
 
@@ -718,7 +722,7 @@ Partial Public Class Form1
             ' box, not just the last character.
             If IsNumeric(降雨強度式bTxtBox.Text) = False Then
                 '数値でないときは、テキストボックスを空にする
-                降雨強度式bTxtBox.Text = vbNullString
+                降雨強度式bTxtBox.Text = ""
             End If
         End If
     End Sub
@@ -727,7 +731,7 @@ Partial Public Class Form1
         'テキストボックスに入力された値が数値かどうか調べる
         If IsNumeric(降雨強度式n1TxtBox.Text) = False Then
             '数値でないときは、テキストボックスを空にする
-            降雨強度式n1TxtBox.Text = vbNullString
+            降雨強度式n1TxtBox.Text = ""
         End If
     End Sub
 
@@ -735,7 +739,7 @@ Partial Public Class Form1
         'テキストボックスに入力された値が数値かどうか調べる
         If IsNumeric(降雨強度式n2TxtBox.Text) = False Then
             '数値でないときは、テキストボックスを空にする
-            降雨強度式n2TxtBox.Text = vbNullString
+            降雨強度式n2TxtBox.Text = ""
         End If
     End Sub
 
@@ -743,7 +747,7 @@ Partial Public Class Form1
         'テキストボックスに入力された値が数値かどうか調べる
         If IsNumeric(下オリフィス敷高TxtBox.Text) = False Then
             '数値でないときは、テキストボックスを空にする
-            下オリフィス敷高TxtBox.Text = vbNullString
+            下オリフィス敷高TxtBox.Text = ""
         End If
     End Sub
 
@@ -751,7 +755,7 @@ Partial Public Class Form1
         'テキストボックスに入力された値が数値かどうか調べる
         If IsNumeric(下オリフィス幅TxtBox.Text) = False Then
             '数値でないときは、テキストボックスを空にする
-            下オリフィス幅TxtBox.Text = vbNullString
+            下オリフィス幅TxtBox.Text = ""
         End If
     End Sub
 
@@ -759,7 +763,7 @@ Partial Public Class Form1
         'テキストボックスに入力された値が数値かどうか調べる
         If IsNumeric(下オリフィス高TxtBox.Text) = False Then
             '数値でないときは、テキストボックスを空にする
-            下オリフィス高TxtBox.Text = vbNullString
+            下オリフィス高TxtBox.Text = ""
         End If
     End Sub
 
@@ -767,7 +771,7 @@ Partial Public Class Form1
         'テキストボックスに入力された値が数値かどうか調べる
         If IsNumeric(下オリフィス径TxtBox.Text) = False Then
             '数値でないときは、テキストボックスを空にする
-            下オリフィス径TxtBox.Text = vbNullString
+            下オリフィス径TxtBox.Text = ""
         End If
     End Sub
 
@@ -775,7 +779,7 @@ Partial Public Class Form1
         'テキストボックスに入力された値が数値かどうか調べる
         If IsNumeric(上オリフィス敷高TxtBox.Text) = False Then
             '数値でないときは、テキストボックスを空にする
-            上オリフィス敷高TxtBox.Text = vbNullString
+            上オリフィス敷高TxtBox.Text = ""
         End If
     End Sub
 

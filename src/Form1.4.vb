@@ -7,19 +7,20 @@ Partial Public Class Form1
     Private Sub 上オリフィス幅TxtBox_TextChanged(sender As Object, e As EventArgs) Handles 上オリフィス幅TxtBox.TextChanged
         ' Any entry that is not numeric wipes the whole box, not just the last keystroke. Clearing
         ' raises TextChanged once more; the empty text fails IsNumeric again, and since the text
-        ' no longer changes the cycle stops there.
+        ' no longer changes the cycle stops there. "" is written, not Nothing: Mono raises TextChanged
+        ' for Nothing even on an empty box, which would never stop.
         If Not IsNumeric(上オリフィス幅TxtBox.Text) Then
-            上オリフィス幅TxtBox.Text = Nothing
+            上オリフィス幅TxtBox.Text = ""
         End If
     End Sub
     Private Sub 上オリフィス高TxtBox_TextChanged(sender As Object, e As EventArgs) Handles 上オリフィス高TxtBox.TextChanged
         If Not IsNumeric(上オリフィス高TxtBox.Text) Then
-            上オリフィス高TxtBox.Text = Nothing
+            上オリフィス高TxtBox.Text = ""
         End If
     End Sub
     Private Sub 上オリフィス径TxtBox_TextChanged(sender As Object, e As EventArgs) Handles 上オリフィス径TxtBox.TextChanged
         If Not IsNumeric(上オリフィス径TxtBox.Text) Then
-            上オリフィス径TxtBox.Text = Nothing
+            上オリフィス径TxtBox.Text = ""
         End If
     End Sub
 
@@ -27,19 +28,19 @@ Partial Public Class Form1
     Private Sub 許容放流量TxtBox_TextChanged(sender As Object, e As EventArgs) Handles 許容放流TxtBox.TextChanged
         ' Same rule as the orifice boxes: a non-numeric entry empties the box.
         If Not IsNumeric(許容放流TxtBox.Text) Then
-            許容放流TxtBox.Text = Nothing
+            許容放流TxtBox.Text = ""
         End If
     End Sub
 
     ''洪水吐敷高,幅
     Private Sub 洪水吐敷高HWLTxtBox_TextChanged(sender As Object, e As EventArgs) Handles 洪水吐敷高HWLTxtBox.TextChanged
         If Not IsNumeric(洪水吐敷高HWLTxtBox.Text) Then
-            洪水吐敷高HWLTxtBox.Text = Nothing
+            洪水吐敷高HWLTxtBox.Text = ""
         End If
     End Sub
     Private Sub 洪水吐幅BTxtBox_TextChanged(sender As Object, e As EventArgs) Handles 洪水吐幅BTxtBox.TextChanged
         If Not IsNumeric(洪水吐幅BTxtBox.Text) Then
-            洪水吐幅BTxtBox.Text = Nothing
+            洪水吐幅BTxtBox.Text = ""
         End If
     End Sub
 #End Region
