@@ -374,12 +374,16 @@ Partial Public Class Form1
                 PrintPreviewDialog1.Height = myRect.Height
                 PrintPreviewDialog1.Width = myRect.Width
                 PrintPreviewDialog1.Document = Me.PrintDocument1
+                ' Mono's preview leaves its own controller on the document, which would send the next
+                ' print to the preview too, so the document's controller is put back afterwards.
+                Dim 印刷制御 As PrintController = PrintDocument1.PrintController
                 Try
                     PrintPreviewDialog1.ShowDialog()
                 Catch ex As Exception
                     Beep()
                     System.Windows.Forms.MessageBox.Show(ex.Message)
                 End Try
+                PrintDocument1.PrintController = 印刷制御
             End If
             PreviewCallflg = False
         End If
