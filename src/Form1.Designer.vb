@@ -897,7 +897,7 @@ Partial Class Form1
         Me.GroupBox5.Controls.Add(Me.Label17)
         Me.GroupBox5.Location = New System.Drawing.Point(8, 6)
         Me.GroupBox5.Name = "GroupBox5"
-        Me.GroupBox5.Size = New System.Drawing.Size(260, 220)
+        Me.GroupBox5.Size = New System.Drawing.Size(250, 220)
         Me.GroupBox5.TabIndex = 48
         Me.GroupBox5.TabStop = False
         Me.GroupBox5.Text = "下段オリフィス"
@@ -1043,9 +1043,9 @@ Partial Class Form1
         Me.GroupBox9.Controls.Add(Me.上オリフィス形状CmbBox)
         Me.GroupBox9.Controls.Add(Me.Label24)
         Me.GroupBox9.Controls.Add(Me.上オリフィスChkBox)
-        Me.GroupBox9.Location = New System.Drawing.Point(276, 6)
+        Me.GroupBox9.Location = New System.Drawing.Point(266, 6)
         Me.GroupBox9.Name = "GroupBox9"
-        Me.GroupBox9.Size = New System.Drawing.Size(260, 250)
+        Me.GroupBox9.Size = New System.Drawing.Size(250, 250)
         Me.GroupBox9.TabIndex = 63
         Me.GroupBox9.TabStop = False
         Me.GroupBox9.Text = "上段オリフィス"
@@ -1193,7 +1193,7 @@ Partial Class Form1
         Me.GroupBox6.Controls.Add(Me.Label31)
         Me.GroupBox6.Location = New System.Drawing.Point(8, 232)
         Me.GroupBox6.Name = "GroupBox6"
-        Me.GroupBox6.Size = New System.Drawing.Size(260, 110)
+        Me.GroupBox6.Size = New System.Drawing.Size(250, 110)
         Me.GroupBox6.TabIndex = 79
         Me.GroupBox6.TabStop = False
         Me.GroupBox6.Text = "洪水吐き"
@@ -1258,9 +1258,9 @@ Partial Class Form1
         Me.GroupBox7.Controls.Add(Me.池形状削除Btn)
         Me.GroupBox7.Controls.Add(Me.池形状挿入Btn)
         Me.GroupBox7.Controls.Add(Me.池形状GrdVw)
-        Me.GroupBox7.Location = New System.Drawing.Point(544, 6)
+        Me.GroupBox7.Location = New System.Drawing.Point(524, 6)
         Me.GroupBox7.Name = "GroupBox7"
-        Me.GroupBox7.Size = New System.Drawing.Size(384, 418)
+        Me.GroupBox7.Size = New System.Drawing.Size(404, 418)
         Me.GroupBox7.TabIndex = 86
         Me.GroupBox7.TabStop = False
         Me.GroupBox7.Text = "池形状"
@@ -1270,7 +1270,7 @@ Partial Class Form1
         Me.池形状GrdVw.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.池形状GrdVw.Location = New System.Drawing.Point(8, 20)
         Me.池形状GrdVw.Name = "池形状GrdVw"
-        Me.池形状GrdVw.Size = New System.Drawing.Size(368, 300)
+        Me.池形状GrdVw.Size = New System.Drawing.Size(388, 300)
         Me.池形状GrdVw.TabIndex = 87
         Me.池形状GrdVw.RowTemplate.Height = 21
         '
@@ -1307,7 +1307,7 @@ Partial Class Form1
         Me.容量計算GrpBox.Controls.Add(Me.四角睡台RdoBtn)
         Me.容量計算GrpBox.Location = New System.Drawing.Point(8, 358)
         Me.容量計算GrpBox.Name = "容量計算GrpBox"
-        Me.容量計算GrpBox.Size = New System.Drawing.Size(368, 52)
+        Me.容量計算GrpBox.Size = New System.Drawing.Size(388, 52)
         Me.容量計算GrpBox.TabIndex = 91
         Me.容量計算GrpBox.TabStop = False
         Me.容量計算GrpBox.Text = "容量計算"
