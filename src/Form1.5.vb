@@ -17,6 +17,9 @@ Partial Public Class Form1
         池形状Table.Columns.Add("面積 m2", GetType(System.Double))
         池形状Table.Columns.Add("容量 m3", GetType(System.Double))
 
+        ' Mono binds a grid again when its window is made, which drops the column settings below.
+        ' This grid sits on a tab that is not shown yet, so its window is made before it is bound.
+        Dim 窓 As IntPtr = 池形状GrdVw.Handle
         池形状GrdVw.DataSource = 池形状Table
 
         '第１列目
