@@ -552,9 +552,9 @@ Partial Class Form1
         '
         '指数nLbl
         '
-        Me.指数nLbl.Location = New System.Drawing.Point(182, 52)
+        Me.指数nLbl.Location = New System.Drawing.Point(182, 48)
         Me.指数nLbl.Name = "指数nLbl"
-        Me.指数nLbl.Size = New System.Drawing.Size(16, 14)
+        Me.指数nLbl.Size = New System.Drawing.Size(18, 18)
         Me.指数nLbl.TabIndex = 13
         Me.指数nLbl.Text = "ｎ"
         Me.指数nLbl.TextAlign = System.Drawing.ContentAlignment.TopLeft
