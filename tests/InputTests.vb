@@ -83,6 +83,9 @@ Public Class InputTests
                    Dim t = 表(f, "池形状Table")
                    f.TabControl1.SelectedIndex = 1
                    Application.DoEvents()
+                   ' The grid keeps the settings 池形状DataGridIn gave it once its tab is shown.
+                   Assert.True(f.池形状GrdVw.Columns(0).ReadOnly And f.池形状GrdVw.Columns(3).ReadOnly)
+                   Assert.Equal("#,##0.##0", f.池形状GrdVw.Columns(3).DefaultCellStyle.Format)
                    For Each 段 In {({"10", "100"}), ({"12", "400"}), ({"13", "400"})}
                        Dim i = t.Rows.Count - 1
                        Ui.入力(f.池形状GrdVw, 1, i, 段(0))
