@@ -4,8 +4,7 @@ Imports System.IO
 Public Class FileTests
 
     Private Shared Function 新しいファイル() As String
-        Dim p = Path.Combine(Path.GetTempPath(), "調整池テスト" & Guid.NewGuid().ToString("N") & ".cho")
-        Return p
+        Return Path.Combine(Path.GetTempPath(), "調整池テスト" & Guid.NewGuid().ToString("N") & ".cho")
     End Function
 
     Private Shared Function 画面(f As Form1) As String()
