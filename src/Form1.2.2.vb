@@ -125,6 +125,29 @@ Partial Public Class Form1
 
     End Sub
 
+    ''' <summary>
+    ''' Mono makes the new-row line a pending row of its own as soon as it becomes current, and
+    ''' leaves stray rows behind it. A click on that line therefore takes the RowEnter rule first and
+    ''' hides the line until the click is over, so that it ends on the blank numbered row at the end.
+    ''' </summary>
+    Private Sub 集水面積GrdVw_MouseDown(sender As Object, e As MouseEventArgs) Handles 集水面積GrdVw.MouseDown
+        If 集水面積GrdVw.NewRowIndex > 0 AndAlso 集水面積GrdVw.HitTest(e.X, e.Y).RowIndex = 集水面積GrdVw.NewRowIndex Then
+            集水面積GrdVw_RowEnter(sender, Nothing)
+            集水面積GrdVw.AllowUserToAddRows = False
+            集水面積GrdVw.CurrentCell = 集水面積GrdVw(1, 集水面積GrdVw.Rows.Count - 1)
+            集水面積GrdVw.BeginInvoke(Sub() 集水面積GrdVw.AllowUserToAddRows = True)
+        End If
+    End Sub
+
+    Private Sub 池形状GrdVw_MouseDown(sender As Object, e As MouseEventArgs) Handles 池形状GrdVw.MouseDown
+        If 池形状GrdVw.NewRowIndex > 0 AndAlso 池形状GrdVw.HitTest(e.X, e.Y).RowIndex = 池形状GrdVw.NewRowIndex Then
+            池形状GrdVw_RowEnter(sender, Nothing)
+            池形状GrdVw.AllowUserToAddRows = False
+            池形状GrdVw.CurrentCell = 池形状GrdVw(1, 池形状GrdVw.Rows.Count - 1)
+            池形状GrdVw.BeginInvoke(Sub() 池形状GrdVw.AllowUserToAddRows = True)
+        End If
+    End Sub
+
     Private Sub 集水面積GrdVw_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles 集水面積GrdVw.CellValueChanged
 
         Dim 行数 As Short = CShort(集水面積GrdVw.CurrentCell.RowIndex)

@@ -106,6 +106,56 @@ Public Class InputTests
                End Sub)
     End Sub
 
+    ''' <summary>A click on the grid's new-row line, as the mouse gives it.</summary>
+    Private Shared Sub 新規行を押す(g As DataGridView)
+        Dim r = g.GetCellDisplayRectangle(1, g.NewRowIndex, False)
+        Dim m As New MouseEventArgs(MouseButtons.Left, 1, r.X + 5, r.Y + 5, 0)
+        Ui.呼ぶ(g, "OnMouseDown", m)
+        Ui.呼ぶ(g, "OnMouseUp", m)
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Calculates and returns the results window's text, or Nothing when it did not open.</summary>
+    Private Shared Function 計算(f As Form1) As String
+        Dim 結果 As String = Nothing
+        Ui.応答.Enqueue(Sub(w)
+                          結果 = TryCast(w, Form2)?.結果Lbl.Text
+                          w.Close()
+                      End Sub)
+        f.計算開始ToolStripMenuItem2.PerformClick()
+        Return 結果
+    End Function
+
+    <Fact>
+    Public Sub TablesAfterACalculation_TheNewRowLineTakesARowAndCalculatesAgain()
+        Dim f = Ui.主画面()
+        Ui.Run(Sub()
+                   Ui.小さな池(f)
+                   Assert.NotNull(計算(f))
+                   ' The calculation dropped the blank last row; a click on the new-row line gives row 5.
+                   f.TabControl1.SelectedIndex = 1
+                   Application.DoEvents()
+                   新規行を押す(f.池形状GrdVw)
+                   Assert.Equal(4, f.池形状GrdVw.CurrentCell.RowIndex)
+                   Ui.入力(f.池形状GrdVw, 1, 4, "14")
+                   Ui.入力(f.池形状GrdVw, 2, 4, "1400")
+                   Ui.表示.Clear()
+                   Assert.Contains("最大流入量", 計算(f))
+                   Assert.Empty(Ui.表示)
+                   Dim 条件 = CType(Ui.値(f, "計算条件"), Class1.計算条件)
+                   Assert.Equal({14.0F, 1400.0F}, {条件.池形状(4).H, CSng(条件.池形状(4).A)})
+                   Assert.Equal(0, 条件.池形状(5).idx)
+
+                   ' The catchment table's new-row line, left empty, does not stop the next calculation.
+                   f.TabControl1.SelectedIndex = 0
+                   Application.DoEvents()
+                   新規行を押す(f.集水面積GrdVw)
+                   Assert.Contains("最大流入量", 計算(f))
+                   Assert.Empty(Ui.表示)
+                   Assert.Equal(2, CType(Ui.値(f, "集水Table"), DataTable).Rows.Count)
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub InputRules_TextNumbersBoundsFormulaTypeAndOrifices()
         Dim f = Ui.主画面()
