@@ -350,10 +350,11 @@ Module Module5
                             e.HasMorePages = True
                             ' The flag is set only when the whole table has been printed.
                             ' Otherwise it stays False, so the next call takes the continuation
-                            ' block on page 3.
+                            ' block on page 3, which starts after the last row drawn here.
                             If 集水idx >= 集水table.Rows.Count Then
                                 条件印刷済flg = True
                             End If
+                            集水idx += 1
                         End If
                         Exit Sub
                     End If
@@ -411,6 +412,8 @@ Module Module5
                 Printy = Printy + dtc
                 e.Graphics.DrawString(s, font1, Brushes.Black, Printx, Printy)
 
+                ' As on page 2, counted on from the rows page 2 has drawn.
+                Datlinecnt = 集水idx - 1 + (e.MarginBounds.Height - Printy) / (font1.GetHeight(e.Graphics) * 1.3)
                 PrDatx1 = 125
                 While 集水idx <= 集水table.Rows.Count
                     s = 計算条件.集水面積(集水idx - 1).idx

@@ -13,13 +13,18 @@ Public Class PrintTests
     ''' <summary>
     ''' Calculates a shallow, wide variant of the small pond, whose every section fits on one page:
     ''' Mono's preview measures fonts in pixels where its printer uses hundredths of an inch, so long
-    ''' tables would break at other rows on paper. Then previews it through the handler behind the gate with Form3
-    ''' answered by 範囲 (Nothing: all pages). Returns, for each page drawn, the sections done after it.
+    ''' tables would break at other rows on paper. 流域数 catchments beyond the first two get 0.5 ha at 0.5.
+    ''' Then previews it through the handler behind the gate with Form3 answered by 範囲 (Nothing: all
+    ''' pages). Returns, for each page drawn, the sections done after it.
     ''' </summary>
-    Private Shared Function 下見(f As Form1, 範囲 As Action(Of Form3)) As List(Of Boolean())
+    Private Shared Function 下見(f As Form1, 範囲 As Action(Of Form3), Optional 流域数 As Integer = 2) As List(Of Boolean())
         Dim 頁 As New List(Of Boolean())
         Dim 終わり = False
         Ui.小さな池(f, 10, 0.1)
+        For i = 2 To 流域数 - 1
+            Ui.入力(f.集水面積GrdVw, 1, i, "0.5")
+            Ui.入力(f.集水面積GrdVw, 2, i, "0.5")
+        Next
         Ui.応答.Enqueue(Sub(w) w.Close())
         f.計算開始ToolStripMenuItem2.PerformClick()
         Dim 記録 As Printing.PrintPageEventHandler = Sub(s, e) 頁.Add(済み())
@@ -79,6 +84,22 @@ Public Class PrintTests
                    Assert.Equal(0, 段(頁.Last()))
                    Assert.Equal(1, currentPage)
                    Assert.False(PreviewCallflg)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Preview_CatchmentRowsRunOnFromPageTwoToPageThreeEachOnce()
+        Dim f = Ui.主画面()
+        Ui.Run(Sub()
+                   Dim 次 As New List(Of Integer)
+                   Dim 記録 As Printing.PrintPageEventHandler = Sub(s, e) 次.Add(集水idx)
+                   AddHandler f.PrintDocument1.PrintPage, 記録
+                   下見(f, Nothing, 15)
+                   RemoveHandler f.PrintDocument1.PrintPage, 記録
+                   ' Page 2 draws rows 1 to 次(1) - 1 and leaves the cursor on the next row; page 3
+                   ' draws from there and ends on row 15.
+                   Assert.InRange(次(1), 2, 15)
+                   Assert.Equal(15, 次(2))
                End Sub)
     End Sub
 
