@@ -375,8 +375,11 @@ Partial Public Class Form1
                 PrintPreviewDialog1.Width = myRect.Width
                 PrintPreviewDialog1.Document = Me.PrintDocument1
                 ' Mono's preview leaves its own controller on the document, which would send the next
-                ' print to the preview too, so the document's controller is put back afterwards.
+                ' print to the preview too, so the document's controller is put back afterwards. A print
+                ' leaves a printing one, which Mono's preview would print through, so the document has
+                ' none while the preview makes its own.
                 Dim 印刷制御 As PrintController = PrintDocument1.PrintController
+                PrintDocument1.PrintController = Nothing
                 Try
                     PrintPreviewDialog1.ShowDialog()
                 Catch ex As Exception

@@ -104,7 +104,7 @@ Public Class PrintTests
     End Sub
 
     <Fact>
-    Public Sub Print_SendsTheSamePagesToThePdfPrinter()
+    Public Sub Print_SendsTheSamePagesToThePdfPrinter_AndAPreviewAfterItPrintsNothing()
         Dim f = Ui.主画面()
         Dim 出力 = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim 開始 = DateTime.Now.AddSeconds(-1)
@@ -126,6 +126,11 @@ Public Class PrintTests
         Assert.NotNull(pdf)
         Dim 中身 = Text.Encoding.ASCII.GetString(File.ReadAllBytes(pdf.FullName))
         Assert.Equal(頁数, Regex.Matches(中身, "/Type\s*/Page[^s]").Count)
+
+        ' A preview after the print draws every page again and sends nothing to the printer.
+        Ui.Run(Sub() Assert.Equal(頁数, 下見(f, Nothing).Count))
+        Threading.Thread.Sleep(5000)
+        Assert.Single(New DirectoryInfo(出力).GetFiles("*.pdf").Where(Function(x) x.LastWriteTime >= 開始))
     End Sub
 
     <Fact>
