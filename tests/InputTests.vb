@@ -152,7 +152,7 @@ Public Class InputTests
                    新規行を押す(f.集水面積GrdVw)
                    Assert.Contains("最大流入量", 計算(f))
                    Assert.Empty(Ui.表示)
-                   Assert.Equal(2, CType(Ui.値(f, "集水Table"), DataTable).Rows.Count)
+                   Assert.Equal(2, 表(f, "集水Table").Rows.Count)
                End Sub)
     End Sub
 
