@@ -35,8 +35,9 @@ Public Class Form3
 
         Me.DialogResult = Windows.Forms.DialogResult.OK
 
-        PreviewFromPage = 開始NumBtn.Value
-        PreviewToPage = 終了NumBtn.Value
+        ' The boxes' text, not Value: Mono's NumericUpDown may not have taken typed text into Value yet.
+        PreviewFromPage = Val(開始NumBtn.Text)
+        PreviewToPage = Val(終了NumBtn.Text)
 
 
         ' A zero in either box, as left by the all-pages option, clears both pages to 0 and sets
@@ -52,7 +53,7 @@ Public Class Form3
         ' e.g. 5 to 3 gives 5 to 5.
         If PreviewFromPage > PreviewToPage Then
             MessageBox.Show("終了ページは開始ページと同ページにします。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
-            PreviewToPage = 開始NumBtn.Value
+            PreviewToPage = PreviewFromPage
         End If
 
     End Sub

@@ -151,10 +151,11 @@ Public Class PrintTests
                    End Using
                    PreviewCallflg = False
 
+                   ' The pages are typed into the boxes, as a user does, and not set through Value.
                    Dim 頁 = 下見(f, Sub(d)
                                        d.ページ指定RdoBtn.Checked = True
-                                       d.開始NumBtn.Value = 2
-                                       d.終了NumBtn.Value = 3
+                                       d.開始NumBtn.Text = "2"
+                                       d.終了NumBtn.Text = "3"
                                    End Sub)
                    Assert.Equal(2, 頁.Count)
                    Assert.Equal(2, 段(頁(0)))
