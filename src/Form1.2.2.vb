@@ -127,25 +127,42 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Mono makes the new-row line a pending row of its own as soon as it becomes current, and
-    ''' leaves stray rows behind it. A click on that line therefore takes the RowEnter rule first and
-    ''' hides the line until the click is over, so that it ends on the blank numbered row at the end.
+    ''' leaves stray rows behind it. A click on that line therefore ends on the blank numbered row at
+    ''' the end, through 空白行へ.
     ''' </summary>
-    Private Sub 集水面積GrdVw_MouseDown(sender As Object, e As MouseEventArgs) Handles 集水面積GrdVw.MouseDown
-        If 集水面積GrdVw.NewRowIndex > 0 AndAlso 集水面積GrdVw.HitTest(e.X, e.Y).RowIndex = 集水面積GrdVw.NewRowIndex Then
-            集水面積GrdVw_RowEnter(sender, Nothing)
-            集水面積GrdVw.AllowUserToAddRows = False
-            集水面積GrdVw.CurrentCell = 集水面積GrdVw(1, 集水面積GrdVw.Rows.Count - 1)
-            集水面積GrdVw.BeginInvoke(Sub() 集水面積GrdVw.AllowUserToAddRows = True)
-        End If
+    Private Sub GrdVw_MouseDown(sender As Object, e As MouseEventArgs) Handles 集水面積GrdVw.MouseDown, 池形状GrdVw.MouseDown
+        Dim g = CType(sender, DataGridView)
+        If g.NewRowIndex > 0 AndAlso g.HitTest(e.X, e.Y).RowIndex = g.NewRowIndex Then 空白行へ(g, 1)
     End Sub
 
-    Private Sub 池形状GrdVw_MouseDown(sender As Object, e As MouseEventArgs) Handles 池形状GrdVw.MouseDown
-        If 池形状GrdVw.NewRowIndex > 0 AndAlso 池形状GrdVw.HitTest(e.X, e.Y).RowIndex = 池形状GrdVw.NewRowIndex Then
-            池形状GrdVw_RowEnter(sender, Nothing)
-            池形状GrdVw.AllowUserToAddRows = False
-            池形状GrdVw.CurrentCell = 池形状GrdVw(1, 池形状GrdVw.Rows.Count - 1)
-            池形状GrdVw.BeginInvoke(Sub() 池形状GrdVw.AllowUserToAddRows = True)
-        End If
+    ''' <summary>
+    ''' Enter or ↓ on a table's last row, or Tab from its last cell, would step onto the new-row line
+    ''' as well. The value being typed is committed first; the key then goes to the row below when
+    ''' the commit has added one, and otherwise ends where a click on the new-row line ends.
+    ''' </summary>
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
+        Dim 欄 = Control.FromHandle(msg.HWnd)
+        For Each g In {集水面積GrdVw, 池形状GrdVw}
+            If (欄 Is g OrElse g.Contains(欄)) AndAlso g.CurrentCell IsNot Nothing AndAlso g.NewRowIndex > 0 AndAlso g.CurrentCell.RowIndex >= g.NewRowIndex - 1 AndAlso
+               (keyData = Keys.Enter Or keyData = Keys.Down Or keyData = Keys.Tab And g.CurrentCell.ColumnIndex = g.ColumnCount - 1) Then
+                Dim 列 = If(keyData = Keys.Tab, 0, g.CurrentCell.ColumnIndex)
+                g.EndEdit()
+                If g.CurrentCell.RowIndex < g.NewRowIndex - 1 Then g.CurrentCell = g(列, g.CurrentCell.RowIndex + 1) Else 空白行へ(g, 列)
+                Return True
+            End If
+        Next
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
+
+    ''' <summary>
+    ''' Takes the RowEnter rule, which adds the blank numbered row when none exists, then hides the
+    ''' new-row line until the click or key is over and puts the current cell on the last row.
+    ''' </summary>
+    Private Sub 空白行へ(g As DataGridView, 列 As Integer)
+        If g Is 集水面積GrdVw Then 集水面積GrdVw_RowEnter(g, Nothing) Else 池形状GrdVw_RowEnter(g, Nothing)
+        g.AllowUserToAddRows = False
+        g.CurrentCell = g(列, g.Rows.Count - 1)
+        g.BeginInvoke(Sub() g.AllowUserToAddRows = True)
     End Sub
 
     Private Sub 集水面積GrdVw_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles 集水面積GrdVw.CellValueChanged

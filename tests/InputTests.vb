@@ -106,6 +106,55 @@ Public Class InputTests
                End Sub)
     End Sub
 
+    ''' <summary>Types text into the current cell and presses Enter as the keyboard gives it: the key
+    ''' goes to the editing control's PreProcessMessage, from where Mono hands it to the grid.</summary>
+    Private Shared Sub Enterで入力(g As DataGridView, 文字 As String)
+        g.BeginEdit(True)
+        g.EditingControl.Text = 文字
+        Dim m = Message.Create(g.EditingControl.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero)
+        g.EditingControl.PreProcessMessage(m)
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub PondTable_EnterTypedDownAColumn_EndsOnTheBlankRowBelow()
+        Dim f = Ui.主画面()
+        Ui.Run(Sub()
+                   Dim t = 表(f, "池形状Table")
+                   f.TabControl1.SelectedIndex = 1
+                   Application.DoEvents()
+                   f.池形状GrdVw.Focus()
+                   f.池形状GrdVw.CurrentCell = f.池形状GrdVw(1, 0)
+                   For Each 水位 In {"20", "21", "22.5", "23"}
+                       Enterで入力(f.池形状GrdVw, 水位)
+                   Next
+                   Assert.Equal({1, 2, 3, 4, 5}, t.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))))
+                   Assert.Equal({20.0, 21.0, 22.5, 23.0}, t.Rows.Cast(Of DataRow).Take(4).Select(Function(r) CDbl(r(1))))
+                   Assert.Equal({0.0, 0.0, 0.0, 0.0}, t.Rows.Cast(Of DataRow).Take(4).Select(Function(r) CDbl(r(2))))
+                   Assert.True(IsDBNull(t.Rows(4)(1)) And IsDBNull(t.Rows(4)(2)))
+                   Assert.Equal(4, f.池形状GrdVw.CurrentCell.RowIndex)
+                   Assert.Equal(6, f.池形状GrdVw.Rows.Count)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CatchmentTable_EnterTypedDownAColumn_EndsOnTheBlankRowBelow()
+        Dim f = Ui.主画面()
+        Ui.Run(Sub()
+                   Dim t = 表(f, "集水Table")
+                   f.集水面積GrdVw.Focus()
+                   f.集水面積GrdVw.CurrentCell = f.集水面積GrdVw(1, 0)
+                   Enterで入力(f.集水面積GrdVw, "1")
+                   Enterで入力(f.集水面積GrdVw, "3")
+                   Assert.Equal({1, 2, 3}, t.Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))))
+                   Assert.Equal({1.0, 3.0}, t.Rows.Cast(Of DataRow).Take(2).Select(Function(r) CDbl(r(1))))
+                   Assert.True(IsDBNull(t.Rows(2)(1)))
+                   Assert.Equal("4.000", f.Σ面積Lbl.Text)
+                   Assert.Equal(2, f.集水面積GrdVw.CurrentCell.RowIndex)
+                   Assert.Equal(4, f.集水面積GrdVw.Rows.Count)
+               End Sub)
+    End Sub
+
     ''' <summary>A click on the grid's new-row line, as the mouse gives it.</summary>
     Private Shared Sub 新規行を押す(g As DataGridView)
         Dim r = g.GetCellDisplayRectangle(1, g.NewRowIndex, False)
