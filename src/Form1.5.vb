@@ -218,11 +218,12 @@ Partial Public Class Form1
         Loop
         If DataCheck = False Then
             MsgBox("集水面積テーブルに未入力ヶ所があります")
+            TabControl1.SelectedIndex = 0
             集水面積GrdVw.Focus()
             Return False
         End If
         '**************************************************************************
-        If 下オリフィス形状CmbBox.SelectedIndex = 0 And 下オリフィス敷高TxtBox.Text = "" Then
+        If 下オリフィス敷高TxtBox.Text = "" Then
             MsgBox("下段オリフィス敷高の値がありません")
             TabControl1.SelectedIndex = 1
             下オリフィス敷高TxtBox.Focus()
@@ -305,7 +306,7 @@ Partial Public Class Form1
         ElseIf 上オリフィスChkBox.Checked = True AndAlso CSng(上オリフィス敷高TxtBox.Text) > CSng(洪水吐敷高HWLTxtBox.Text) Then
             MsgBox("上段オリフィス敷高が洪水吐き敷高より高い値になっています。")
             TabControl1.SelectedIndex = 1
-            洪水吐幅BTxtBox.Focus()
+            上オリフィス敷高TxtBox.Focus()
             Return False
         ElseIf 池形状Table.Rows.Count <= 0 Then
             MsgBox("池の形状が入力されていません")
@@ -317,10 +318,10 @@ Partial Public Class Form1
         池形状GrdVw.CurrentCell = 池形状GrdVw(0, 0)
         L = 0
         ' The first pond row is the pond bottom, and its level must equal the lower orifice sill
-        ' exactly as a Single, e.g. 10.5 matches 10.50 but not 10.501. Moving the current cell to
-        ' (0,0) just above ends any edit in progress, so typed values are in the table before they
-        ' are read.
-        If CSng(下オリフィス敷高TxtBox.Text) <> 池形状Table.Rows(L).Item(1) Then
+        ' exactly as a Single, e.g. 10.5 matches 10.50 but not 10.501; a blank first level matches
+        ' nothing. Moving the current cell to (0,0) just above ends any edit in progress, so typed
+        ' values are in the table before they are read.
+        If IsDBNull(池形状Table.Rows(L).Item(1)) OrElse CSng(下オリフィス敷高TxtBox.Text) <> 池形状Table.Rows(L).Item(1) Then
             MsgBox("下段オリフィス敷き高と池底版高が合いません")
             TabControl1.SelectedIndex = 1
             池形状GrdVw.Focus()

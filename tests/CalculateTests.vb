@@ -40,7 +40,19 @@ Public Class CalculateTests
                        (壊す:=Sub() f.下オリフィス敷高TxtBox.Text = "9.5", 直す:=Sub() f.下オリフィス敷高TxtBox.Text = "10",
                         文言:="下段オリフィス敷き高と池底版高が合いません", タブ:=1),
                        (壊す:=Sub() f.洪水吐敷高HWLTxtBox.Text = "12.5", 直す:=Sub() f.洪水吐敷高HWLTxtBox.Text = "12",
-                        文言:="洪水吐き敷き高と同じ高さがありません", タブ:=1)}
+                        文言:="洪水吐き敷き高と同じ高さがありません", タブ:=1),
+                       (壊す:=Sub()
+                                f.下オリフィス形状CmbBox.SelectedIndex = 1
+                                f.下オリフィス径TxtBox.Text = "0.3"
+                                f.下オリフィス敷高TxtBox.Text = ""
+                            End Sub,
+                        直す:=Sub()
+                                f.下オリフィス形状CmbBox.SelectedIndex = 0
+                                f.下オリフィス敷高TxtBox.Text = "10"
+                                f.下オリフィス幅TxtBox.Text = "0.3"
+                                f.下オリフィス高TxtBox.Text = "0.3"
+                            End Sub,
+                        文言:="下段オリフィス敷高の値がありません", タブ:=1)}
                    f.計算打切時間NumBtn.Value = 2
                    For Each c In 場合
                        c.壊す()
@@ -51,6 +63,17 @@ Public Class CalculateTests
                        Assert.Equal(c.タブ, f.TabControl1.SelectedIndex)
                        c.直す()
                    Next
+
+                   ' A pond table left with its blank row only.
+                   f.TabControl1.SelectedIndex = 1
+                   For i = 1 To 4
+                       f.池形状GrdVw.CurrentCell = f.池形状GrdVw(1, 0)
+                       Ui.応答.Enqueue(Ui.答える(DialogResult.Yes))
+                       f.池形状削除Btn.PerformClick()
+                   Next
+                   Ui.表示.Clear()
+                   f.計算ToolStrp1.PerformClick()
+                   Assert.Equal({"下段オリフィス敷き高と池底版高が合いません"}, Ui.表示)
                End Sub)
     End Sub
 
