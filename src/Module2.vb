@@ -110,7 +110,8 @@ Module Module2
             End Try
             cnt += 1
         End While
-        平均流出係数.AVG = 平均流出係数.ΣAf / 平均流出係数.ΣA
+        ' With no area the mean is 0, not 0 / 0.
+        平均流出係数.AVG = If(平均流出係数.ΣA = 0, 0, 平均流出係数.ΣAf / 平均流出係数.ΣA)
     End Sub
 
     '4.波形作成(流入量計算モジュール内だけで使うため、呼び出し側へのデータ返却の必要のないもの。ただし仮流入はClass変数で指定できない…）

@@ -90,6 +90,8 @@ Module Module3
                 End If
                 cnt += 1
             Loop While cnt < 池形状table.Rows.Count
+            ' Each Exit Do above leaves cnt on its row, so only a table read to its last row passes.
+            通しフラグ = cnt >= 池形状table.Rows.Count
         Catch ex As Exception
         End Try
         Return 通しフラグ
@@ -255,7 +257,7 @@ Module Module3
                 Else '円形オリフィス、または管渠のとき
                     h1 = BotmOr_HL + BotmOr_Φ * 1.2
                     Dim bA As Single = 円形通水断面計算(BotmOr_HL, BotmOr_Φ, h1)
-                    f1 = BotmOr_C2 * bA * (((水位 - BotmOr_HL) ^ 1.5) / (水位 - BotmOr_HL))
+                    f1 = BotmOr_C2 * bA * (((h1 - BotmOr_HL) ^ 1.5) / (h1 - BotmOr_HL))
                     h2 = BotmOr_HL + BotmOr_Φ * 1.8
                     bA = 円形通水断面計算(BotmOr_HL, BotmOr_Φ, h2)
                     f2 = BotmOr_C1 * bA * Math.Sqrt(g * ((h2 - BotmOr_HL) - BotmOr_Φ / 2))
@@ -325,7 +327,7 @@ Module Module3
                     Else '円形オリフィス、または管渠のとき
                         h1 = BotmOr_HL + BotmOr_Φ * 1.2
                         Dim bA As Single = 円形通水断面計算(BotmOr_HL, BotmOr_Φ, h1)
-                        f1 = BotmOr_C2 * bA * (((水位 - BotmOr_HL) ^ 1.5) / (水位 - BotmOr_HL))
+                        f1 = BotmOr_C2 * bA * (((h1 - BotmOr_HL) ^ 1.5) / (h1 - BotmOr_HL))
                         h2 = BotmOr_HL + BotmOr_Φ * 1.8
                         bA = 円形通水断面計算(BotmOr_HL, BotmOr_Φ, h2)
                         f2 = BotmOr_C1 * bA * Math.Sqrt(g * ((h2 - BotmOr_HL) - BotmOr_Φ / 2))

@@ -130,13 +130,15 @@ Module Module4
                 ' so retry from the saved point with a tenth of the step.
                 If Hpre > Hnext Then
                     If Hcriteria = True Then
-                        If HDif > Single.MinValue Then
+                        If Hpre2 + HDif / 10 <> Hpre2 Then
                             HDif /= 10
                             Hpre = Hpre2 + HDif
                             Hcriteria = False
                         Else
-                            ' Interpolates between the bracketing guesses by their gaps, then
-                            ' allows one more evaluation before leaving.
+                            ' Once a tenth of the step no longer moves the level, as where the
+                            ' outflow jumps and no level meets the tolerance, interpolates
+                            ' between the bracketing guesses by their gaps, then allows one more
+                            ' evaluation before leaving.
                             Hpre = Hpre2 + HDif * (Hhaba / (Hhaba + Math.Abs(Hpre - Hnext)))
                             LoopOut = True
                         End If
@@ -150,7 +152,7 @@ Module Module4
 
                 Else
                     If Hhaba_back = True Then
-                        If HDif > Single.MinValue Then
+                        If Hpre2 - HDif / 10 <> Hpre2 Then
                             HDif /= 10
                             Hpre = Hpre2 - HDif
                             Hhaba_back = False

@@ -137,6 +137,46 @@ Public Class CalculateTests
         ' Filled to the centre, the wetted area is half the circle.
         放流量計算(c, 10.2, 1, 0, 下, 上, 越)
         Assert.Equal(1.8 * Math.PI * 0.02 * Math.Sqrt(0.2), 下, 3)
+        ' The transition band runs straight from the weir flow at 1.2φ to the orifice flow at 1.8φ.
+        Dim 端 As Single
+        放流量計算(c, 10.48, 1, 0, 端, 上, 越)
+        放流量計算(c, 10.72, 3, 0, 下, 上, 越)
+        端 = (端 + 下) / 2
+        放流量計算(c, 10.6, 2, 0, 下, 上, 越)
+        Assert.Equal(端, 下, 3)
+    End Sub
+
+    <Fact>
+    Public Sub Routing_EndsWithACrestInsideTheOrificeTransitionBand_AndWithNoCatchment()
+        Dim f = Ui.主画面()
+        Ui.Run(Sub()
+                   Ui.小さな池(f)
+                   ' The spillway at 10.2 m starts to count only past 10.54 m, where the outflow jumps.
+                   f.洪水吐敷高HWLTxtBox.Text = "10.2"
+                   For Each 段 In {(0, "10", "1500"), (1, "10.2", "1600"), (2, "10.6", "1700"), (3, "11", "1800"), (4, "12", "3000")}
+                       Ui.入力(f.池形状GrdVw, 1, 段.Item1, 段.Item2)
+                       Ui.入力(f.池形状GrdVw, 2, 段.Item1, 段.Item3)
+                   Next
+                   Dim 結果 As String = Nothing
+                   Dim 読む As Action(Of Form) = Sub(w)
+                                                    結果 = CType(w, Form2).結果Lbl.Text
+                                                    w.Close()
+                                                End Sub
+                   Ui.応答.Enqueue(読む)
+                   f.計算開始ToolStripMenuItem2.PerformClick()
+                   Assert.Matches("最大貯水位＝10\.5\d\d m", 結果)
+
+                   ' Both catchments deleted: no inflow at all.
+                   For i = 1 To 2
+                       f.集水面積GrdVw.CurrentCell = f.集水面積GrdVw(1, 0)
+                       Ui.応答.Enqueue(Ui.答える(DialogResult.Yes))
+                       f.集水面積削除Btn.PerformClick()
+                   Next
+                   結果 = Nothing
+                   Ui.応答.Enqueue(読む)
+                   f.計算開始ToolStripMenuItem2.PerformClick()
+                   Assert.Contains("最大流入量＝0.000 m3/sec", 結果)
+               End Sub)
     End Sub
 
     <Fact>
