@@ -290,10 +290,11 @@ Partial Public Class Form1
                 Filereadflg = True
                 'データセットをウィンドウ上に描画
                 Dataget()
+                ' Only a file that was read becomes the one an overwrite save writes to.
+                Filename = OpenFileDialog1.FileName
             End If
         End If
         ' After opening, print and preview stay disabled until the calculation is run again.
-        Filename = OpenFileDialog1.FileName
         印刷プレビューToolStripMenuItem1.Enabled = False
         印刷ToolStripMenuItem1.Enabled = False
         保存ToolStrp1.Enabled = False

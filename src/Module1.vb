@@ -9,9 +9,10 @@ Module Module1
     Public Function BinaryRead(ByRef 計算条件 As Class1.計算条件, ByVal fileName As String) As Boolean
         'ファイルの読み込みを行う。
         Dim ret As Boolean = True
+        Dim fs As System.IO.FileStream = Nothing
         Try
             'ファイルを開く
-            Dim fs As New System.IO.FileStream(fileName, System.IO.FileMode.Open)
+            fs = New System.IO.FileStream(fileName, System.IO.FileMode.Open)
             Dim r As New System.IO.BinaryReader(fs)
 
             '調整池名
@@ -83,8 +84,9 @@ Module Module1
             r.Dispose()
 
         Catch ex As Exception
-            ' A missing or short file lands here: the message is shown and False returned, with
-            ' 計算条件 possibly partly filled.
+            ' A missing or short file lands here: the file is let go, the message is shown and
+            ' False returned, with 計算条件 possibly partly filled.
+            If fs IsNot Nothing Then fs.Close()
             Beep()
             MessageBox.Show(ex.Message)
             ret = False

@@ -100,6 +100,8 @@ Public Class FileTests
                    f.開くToolStripMenuItem1.PerformClick()
                    Assert.Single(Ui.表示)
                    Assert.Equal(前, 画面(f))
+                   ' The next overwrite save asks for a name rather than writing over that file.
+                   Assert.True(String.IsNullOrEmpty(CStr(Ui.値(f, "Filename"))))
                End Sub)
         File.Delete(p)
     End Sub
