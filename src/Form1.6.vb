@@ -99,7 +99,8 @@ Partial Public Class Form1
             i = 0
             ' Only the leading complete rows are copied. The first row with an empty value in
             ' column 1, 2 or 3, such as the blank entry row Dataget appends, ends the copy and
-            ' everything after it is ignored.
+            ' everything after it is ignored. As for the areas, ReDim leaves no stale entries.
+            ReDim 計算条件.池形状(99)
             While i < 池形状Table.Rows.Count
                 If (IsDBNull(池形状Table.Rows(i)(1)) = True Or _
                     IsDBNull(池形状Table.Rows(i)(2)) = True Or _
@@ -156,15 +157,14 @@ Partial Public Class Form1
             集水Row(2) = 計算条件.集水面積(i).F
             集水Table.Rows.Add(集水Row)
             集水面積GrdVw.DataSource = 集水Table
-            ' The total and average labels are recomputed after every added row, so they end with
-            ' the whole table's figures. With no stored areas the loop body never runs and both
-            ' labels keep their previous text.
             i += 1
-            集水面積合計計算(集水Table)
-            Σ面積Lbl.Text = Format(平均流出係数.ΣA, "#,##0.##0")
-            平均流出係数計算(集水Table)
-            平均流出係数Lbl.Text = Format(平均流出係数.AVG, "0.##0")
         End While
+        ' The total and average labels are computed once the whole table is loaded, with no
+        ' stored areas too.
+        集水面積合計計算(集水Table)
+        Σ面積Lbl.Text = Format(平均流出係数.ΣA, "#,##0.##0")
+        平均流出係数計算(集水Table)
+        平均流出係数Lbl.Text = Format(平均流出係数.AVG, "0.##0")
         集水Row = 集水Table.NewRow()
         集水Row(0) = 集水Table.Rows.Count + 1
         集水Table.Rows.Add(集水Row)

@@ -69,6 +69,34 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub OpenDeleteALevelSave_TheFileNoLongerHoldsThatLevel()
+        Dim f = Ui.主画面()
+        Dim p = 新しいファイル()
+        Ui.Run(Sub()
+                   Ui.小さな池(f)
+                   Ui.入力(f.池形状GrdVw, 1, 4, "14")
+                   Ui.入力(f.池形状GrdVw, 2, 4, "1400")
+                   Ui.応答.Enqueue(Ui.ファイル名(f.SaveFileDialog1, p))
+                   Ui.呼ぶ(f, "保存ToolStripMenuItem1_Click", f, EventArgs.Empty)
+                   f.新規作成ToolStripMenuItem.PerformClick()
+                   Ui.応答.Enqueue(Ui.ファイル名(f.OpenFileDialog1, p))
+                   f.開くToolStrp1.PerformClick()
+                   f.TabControl1.SelectedIndex = 1
+                   f.池形状GrdVw.CurrentCell = f.池形状GrdVw(1, 4)
+                   Ui.応答.Enqueue(Ui.答える(DialogResult.Yes))
+                   f.池形状削除Btn.PerformClick()
+                   Ui.呼ぶ(f, "保存ToolStripMenuItem1_Click", f, EventArgs.Empty)
+                   f.新規作成ToolStripMenuItem.PerformClick()
+                   Ui.応答.Enqueue(Ui.ファイル名(f.OpenFileDialog1, p))
+                   f.開くToolStrp1.PerformClick()
+                   Assert.Equal({"No 5を削除しますか？"}, Ui.表示)
+                   ' Levels 10 to 13 and the blank row.
+                   Assert.Equal(5, f.池形状GrdVw.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+               End Sub)
+        File.Delete(p)
+    End Sub
+
+    <Fact>
     Public Sub SaveAs_OverwritesTheChosenFile_WhileCreateNewRefusesIt()
         Dim f = Ui.主画面()
         Dim p = 新しいファイル()
