@@ -409,6 +409,11 @@ Partial Public Class Form1
             PrintDialog1.AllowSomePages = True
             Try
                 If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    ' All pages clears the range an earlier print or preview left, as Form3 does.
+                    If PrintDocument1.PrinterSettings.PrintRange = PrintRange.AllPages Then
+                        PrintDocument1.PrinterSettings.FromPage = 0
+                        PrintDocument1.PrinterSettings.ToPage = 0
+                    End If
                     PrintDocument1.Print()
                 End If
             Catch ex As Exception

@@ -255,10 +255,10 @@ Partial Public Class Form1
             e.PageSettings.PrinterSettings.FromPage = PreviewFromPage
             e.PageSettings.PrinterSettings.ToPage = PreviewToPage
         End If
-        ' PageFlg becomes True only when FromPage is zero or below. Set in the preview, that range
-        ' decides the flag handed to PrintDocset.
+        ' PageFlg becomes True only when FromPage and ToPage are zero or below. Set in the preview,
+        ' that range decides the flag handed to PrintDocset.
         If e.PageSettings.PrinterSettings.FromPage <= 0 And _
-            e.PageSettings.PrinterSettings.FromPage <= 0 Then
+            e.PageSettings.PrinterSettings.ToPage <= 0 Then
             PageFlg = True
         End If
 

@@ -1748,8 +1748,8 @@ Module Module5
 
                 Dim kijun As Double
                 Dim sheild As Single
-                ' Units per mm/hr. With ymax = 100 this is 350 / 100 = 3.5, so 40 mm/hr plots 140
-                ' units below the top edge.
+                ' Units per mm of rainfall R. With ymax = 100 this is 350 / 100 = 3.5, so 40 mm plots
+                ' 140 units below the top edge.
                 sheild = 350 / ymax
                 kijun = yline
 
@@ -1757,7 +1757,7 @@ Module Module5
                 lp2.DashStyle = DashStyle.Dash
                 lp2.DashOffset = 3
 
-                s = Format(0, "#,##0.##0") & " mm/hr"
+                s = Format(0, "#,##0.##0") & " mm"
                 font1 = New Font("ＭＳゴシック", 9)
                 PrDatx1 = e.MarginBounds.Left + 100
                 PrDaty1 = e.MarginBounds.Top + 100
@@ -1771,7 +1771,7 @@ Module Module5
                     PrDaty1 = e.MarginBounds.Top + 100 + kijun * sheild
                     PrDaty2 = e.MarginBounds.Top + 100 + kijun * sheild
                     e.Graphics.DrawLine(lp2, PrDatx1, PrDaty1, PrDatx2, PrDaty2)
-                    s = Format(kijun, "#,##0.##0") & " mm/hr"
+                    s = Format(kijun, "#,##0.##0") & " mm"
                     e.Graphics.DrawString(s, font1, Brushes.Black, PrDatx1, PrDaty1 - font1.GetHeight(e.Graphics) / 2, sf1)
                     kijun = kijun + yline
                 Loop
@@ -2198,8 +2198,9 @@ Module Module5
         ' A negative range also lands in this smallest band.
         If x < 0.01 Then
             Ymaxdata = 0.001
-            ' If Maxdata is already below the starting unit, the loop does not run. Ymaxdata keeps
-            ' the starting unit and linepit keeps whatever the caller passed in.
+            ' If Maxdata is already below the starting unit, as a zero peak is, the loop does not
+            ' run: Ymaxdata keeps the starting unit and linepit this half unit.
+            linepit = 0.0005
             While Ymaxdata <= Maxdata
                 Ymaxdata = Ymaxdata + 0.001
                 If Ymaxdata <= 0.005 Then

@@ -111,6 +111,12 @@ Public Class PrintTests
         Dim 頁数 As Integer
         Ui.Run(Sub()
                    頁数 = 下見(f, Nothing).Count
+                   ' A preview of pages 2 and 3 comes first; the print of all pages still sends every page.
+                   下見(f, Sub(d)
+                              d.ページ指定RdoBtn.Checked = True
+                              d.開始NumBtn.Text = "2"
+                              d.終了NumBtn.Text = "3"
+                          End Sub)
                    Ui.応答.Enqueue(Sub(w) CType(Ui.値(f.PrintDialog1, "accept_button"), Button).PerformClick())
                    Ui.呼ぶ(f, "印刷ToolStripMenuItem1_Click_1", f, EventArgs.Empty)
                    Assert.Empty(Ui.表示)
@@ -167,7 +173,7 @@ Public Class PrintTests
     Public Sub Yaxisset_PicksTopAndStepByBand()
         For Each c In {(最大:=37.2, 最小:=0.0, 上:=40.0, 間:=5.0), (最大:=12.3, 最小:=10.0, 上:=13.0, 間:=1.0),
                        (最大:=750.0, 最小:=0.0, 上:=800.0, 間:=100.0), (最大:=25000.0, 最小:=0.0, 上:=30000.0, 間:=5000.0),
-                       (最大:=-5.0, 最小:=0.0, 上:=0.001, 間:=7.0)}
+                       (最大:=0.0, 最小:=0.0, 上:=0.001, 間:=0.0005)}
             Dim 上 As Double, 間 As Double = 7
             Yaxisset(c.最大, 上, 間, c.最小)
             Assert.Equal(c.上, 上, 6)
