@@ -265,8 +265,8 @@ Partial Public Class Form1
         池形状GrdVw(0, 0).Value = 1　　　　　　　　　'最初の行「No」を1にする
         水位上昇NumBtn.Value = 10
         水位許容誤差NumBtn.Value = 1
-        四角睡台RdoBtn.Checked = True
-        四角睡台簡易RdoBtn.Checked = False
+        四角錐台RdoBtn.Checked = True
+        四角錐台簡易RdoBtn.Checked = False
         ' With Filename empty, the next overwrite save opens the save dialog.
         Filename = vbNullString
 
@@ -469,7 +469,7 @@ Partial Public Class Form1
 
     '　バージョン情報選択時
     '　　AboutBoxを表示する
-    Private Sub バージョン情報ToolStripMenuItem_1Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles バージョン情報ToolStripMenuItem1.Click
+    Private Sub バージョン情報ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles バージョン情報ToolStripMenuItem1.Click
         My.Computer.Audio.PlaySystemSound(System.Media.SystemSounds.Asterisk)
         AboutBox1.ShowDialog() 'VS2008はShowDialogじゃないと動かない
     End Sub

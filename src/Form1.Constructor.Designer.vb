@@ -17,8 +17,8 @@ Partial Class Form1
     Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents 終了ToolStrp1 As System.Windows.Forms.ToolStripButton
     Friend WithEvents 容量計算GrpBox As System.Windows.Forms.GroupBox
-    Friend WithEvents 四角睡台簡易RdoBtn As System.Windows.Forms.RadioButton
-    Friend WithEvents 四角睡台RdoBtn As System.Windows.Forms.RadioButton
+    Friend WithEvents 四角錐台簡易RdoBtn As System.Windows.Forms.RadioButton
+    Friend WithEvents 四角錐台RdoBtn As System.Windows.Forms.RadioButton
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label

@@ -125,7 +125,7 @@ Partial Class Form1
         Me.前方波形RdoBtn = New System.Windows.Forms.RadioButton()
         Me.中央波形RdoBtn = New System.Windows.Forms.RadioButton()
         Me.後方波形RdoBtn = New System.Windows.Forms.RadioButton()
-        Me.許容放流量 = New System.Windows.Forms.GroupBox()
+        Me.許容放流量GrpBox = New System.Windows.Forms.GroupBox()
         Me.許容放流TxtBox = New System.Windows.Forms.TextBox()
         Me.Label16 = New System.Windows.Forms.Label()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
@@ -181,8 +181,8 @@ Partial Class Form1
         Me.池形状削除Btn = New System.Windows.Forms.Button()
         Me.池形状No振直Btn = New System.Windows.Forms.Button()
         Me.容量計算GrpBox = New System.Windows.Forms.GroupBox()
-        Me.四角睡台RdoBtn = New System.Windows.Forms.RadioButton()
-        Me.四角睡台簡易RdoBtn = New System.Windows.Forms.RadioButton()
+        Me.四角錐台RdoBtn = New System.Windows.Forms.RadioButton()
+        Me.四角錐台簡易RdoBtn = New System.Windows.Forms.RadioButton()
         Me.GroupBox8 = New System.Windows.Forms.GroupBox()
         Me.Label34 = New System.Windows.Forms.Label()
         Me.水位上昇NumBtn = New System.Windows.Forms.NumericUpDown()
@@ -217,7 +217,7 @@ Partial Class Form1
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox3.SuspendLayout()
         Me.GroupBox4.SuspendLayout()
-        Me.許容放流量.SuspendLayout()
+        Me.許容放流量GrpBox.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
         Me.GroupBox5.SuspendLayout()
         Me.GroupBox9.SuspendLayout()
@@ -434,7 +434,7 @@ Partial Class Form1
         'TabPage1
         '
         Me.TabPage1.Controls.Add(Me.GroupBox2)
-        Me.TabPage1.Controls.Add(Me.許容放流量)
+        Me.TabPage1.Controls.Add(Me.許容放流量GrpBox)
         Me.TabPage1.Controls.Add(Me.GroupBox4)
         Me.TabPage1.Controls.Add(Me.GroupBox3)
         Me.TabPage1.Controls.Add(Me.GroupBox1)
@@ -762,16 +762,16 @@ Partial Class Form1
         Me.後方波形RdoBtn.Text = "後方集中型"
         Me.後方波形RdoBtn.UseVisualStyleBackColor = True
         '
-        '許容放流量
+        '許容放流量GrpBox
         '
-        Me.許容放流量.Controls.Add(Me.Label16)
-        Me.許容放流量.Controls.Add(Me.許容放流TxtBox)
-        Me.許容放流量.Location = New System.Drawing.Point(8, 372)
-        Me.許容放流量.Name = "許容放流量"
-        Me.許容放流量.Size = New System.Drawing.Size(400, 52)
-        Me.許容放流量.TabIndex = 36
-        Me.許容放流量.TabStop = False
-        Me.許容放流量.Text = "許容放流量"
+        Me.許容放流量GrpBox.Controls.Add(Me.Label16)
+        Me.許容放流量GrpBox.Controls.Add(Me.許容放流TxtBox)
+        Me.許容放流量GrpBox.Location = New System.Drawing.Point(8, 372)
+        Me.許容放流量GrpBox.Name = "許容放流量GrpBox"
+        Me.許容放流量GrpBox.Size = New System.Drawing.Size(400, 52)
+        Me.許容放流量GrpBox.TabIndex = 36
+        Me.許容放流量GrpBox.TabStop = False
+        Me.許容放流量GrpBox.Text = "許容放流量"
         '
         '許容放流TxtBox
         '
@@ -1303,8 +1303,8 @@ Partial Class Form1
         '
         '容量計算GrpBox
         '
-        Me.容量計算GrpBox.Controls.Add(Me.四角睡台簡易RdoBtn)
-        Me.容量計算GrpBox.Controls.Add(Me.四角睡台RdoBtn)
+        Me.容量計算GrpBox.Controls.Add(Me.四角錐台簡易RdoBtn)
+        Me.容量計算GrpBox.Controls.Add(Me.四角錐台RdoBtn)
         Me.容量計算GrpBox.Location = New System.Drawing.Point(8, 358)
         Me.容量計算GrpBox.Name = "容量計算GrpBox"
         Me.容量計算GrpBox.Size = New System.Drawing.Size(388, 52)
@@ -1312,25 +1312,25 @@ Partial Class Form1
         Me.容量計算GrpBox.TabStop = False
         Me.容量計算GrpBox.Text = "容量計算"
         '
-        '四角睡台RdoBtn
+        '四角錐台RdoBtn
         '
-        Me.四角睡台RdoBtn.Checked = True
-        Me.四角睡台RdoBtn.Location = New System.Drawing.Point(12, 22)
-        Me.四角睡台RdoBtn.Name = "四角睡台RdoBtn"
-        Me.四角睡台RdoBtn.Size = New System.Drawing.Size(150, 18)
-        Me.四角睡台RdoBtn.TabIndex = 92
-        Me.四角睡台RdoBtn.TabStop = True
-        Me.四角睡台RdoBtn.Text = "四角錐台"
-        Me.四角睡台RdoBtn.UseVisualStyleBackColor = True
+        Me.四角錐台RdoBtn.Checked = True
+        Me.四角錐台RdoBtn.Location = New System.Drawing.Point(12, 22)
+        Me.四角錐台RdoBtn.Name = "四角錐台RdoBtn"
+        Me.四角錐台RdoBtn.Size = New System.Drawing.Size(150, 18)
+        Me.四角錐台RdoBtn.TabIndex = 92
+        Me.四角錐台RdoBtn.TabStop = True
+        Me.四角錐台RdoBtn.Text = "四角錐台"
+        Me.四角錐台RdoBtn.UseVisualStyleBackColor = True
         '
-        '四角睡台簡易RdoBtn
+        '四角錐台簡易RdoBtn
         '
-        Me.四角睡台簡易RdoBtn.Location = New System.Drawing.Point(170, 22)
-        Me.四角睡台簡易RdoBtn.Name = "四角睡台簡易RdoBtn"
-        Me.四角睡台簡易RdoBtn.Size = New System.Drawing.Size(190, 18)
-        Me.四角睡台簡易RdoBtn.TabIndex = 93
-        Me.四角睡台簡易RdoBtn.Text = "簡易（平均断面法）"
-        Me.四角睡台簡易RdoBtn.UseVisualStyleBackColor = True
+        Me.四角錐台簡易RdoBtn.Location = New System.Drawing.Point(170, 22)
+        Me.四角錐台簡易RdoBtn.Name = "四角錐台簡易RdoBtn"
+        Me.四角錐台簡易RdoBtn.Size = New System.Drawing.Size(190, 18)
+        Me.四角錐台簡易RdoBtn.TabIndex = 93
+        Me.四角錐台簡易RdoBtn.Text = "簡易（平均断面法）"
+        Me.四角錐台簡易RdoBtn.UseVisualStyleBackColor = True
         '
         'GroupBox8
         '
@@ -1451,8 +1451,8 @@ Partial Class Form1
         Me.GroupBox3.PerformLayout()
         Me.GroupBox4.ResumeLayout(False)
         Me.GroupBox4.PerformLayout()
-        Me.許容放流量.ResumeLayout(False)
-        Me.許容放流量.PerformLayout()
+        Me.許容放流量GrpBox.ResumeLayout(False)
+        Me.許容放流量GrpBox.PerformLayout()
         Me.GroupBox2.ResumeLayout(False)
         Me.GroupBox2.PerformLayout()
         Me.GroupBox5.ResumeLayout(False)

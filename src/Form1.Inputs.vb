@@ -48,7 +48,7 @@ Partial Public Class Form1
 #Region "定数の条件"
 
 
-    'ErrMassageに取得したエラーメッセージを代入
+    'ErrMessageに取得したエラーメッセージを代入
 
     ''降雨強度
     Private Sub 降雨強度補正NumBtn_ValueChanged(sender As Object, e As EventArgs) Handles 降雨強度補正NumBtn.ValueChanged
@@ -63,8 +63,8 @@ Partial Public Class Form1
             Dim Min As String = Format(0.1F, "0.00")
             Dim Max As String = Format(2.0F, "0.00")
 
-            Dim ErrMmassge As String = "降雨強度式の補正は" & Min & "～" & Max & "以下でお願いします。"
-            エラーPro.SetError(降雨強度補正NumBtn, ErrMmassge)
+            Dim ErrMessage As String = "降雨強度式の補正は" & Min & "～" & Max & "以下でお願いします。"
+            エラーPro.SetError(降雨強度補正NumBtn, ErrMessage)
 
         Else
             エラーPro.SetError(降雨強度補正NumBtn, Nothing)
@@ -80,8 +80,8 @@ Partial Public Class Form1
             Dim Min As String = CStr(1) & "時間"
             Dim Max As String = CStr(48) & "時間"
 
-            Dim ErrMmassge As String = "降雨継続時間は" & Min & "～" & Max & "以内でお願いします。"
-            エラーPro.SetError(降雨継続時間NumBtn, ErrMmassge)
+            Dim ErrMessage As String = "降雨継続時間は" & Min & "～" & Max & "以内でお願いします。"
+            エラーPro.SetError(降雨継続時間NumBtn, ErrMessage)
 
         Else
             エラーPro.SetError(降雨継続時間NumBtn, Nothing)
@@ -97,8 +97,8 @@ Partial Public Class Form1
             Dim Min As String = CStr(1) & "分"
             Dim Max As String = CStr(60) & "分"
 
-            Dim ErrMmassge As String = "計算時間間隔は" & Min & "～" & Max & "以内でお願いします。"
-            エラーPro.SetError(計算時間間隔NumBtn, ErrMmassge)
+            Dim ErrMessage As String = "計算時間間隔は" & Min & "～" & Max & "以内でお願いします。"
+            エラーPro.SetError(計算時間間隔NumBtn, ErrMessage)
 
         Else
             エラーPro.SetError(計算時間間隔NumBtn, Nothing)
@@ -114,8 +114,8 @@ Partial Public Class Form1
             Dim Min As String = CStr(1) & "時間"
             Dim Max As String = CStr(72) & "時間"
 
-            Dim ErrMmassge As String = "計算打切り時間は" & Min & "～" & Max & "以内でお願いします。"
-            エラーPro.SetError(計算打切時間NumBtn, ErrMmassge)
+            Dim ErrMessage As String = "計算打切り時間は" & Min & "～" & Max & "以内でお願いします。"
+            エラーPro.SetError(計算打切時間NumBtn, ErrMessage)
 
         Else
             エラーPro.SetError(計算打切時間NumBtn, Nothing)
@@ -135,8 +135,8 @@ Partial Public Class Form1
             Dim Min As String = CStr(0.6F)
             Dim Max As String = CStr(0.95F)
 
-            Dim ErrMmassge As String = "流量係数Ｃ１は" & Min & "～" & Max & "以内でお願いします。"
-            エラーPro.SetError(下流量係数C1NumBtn, ErrMmassge)
+            Dim ErrMessage As String = "流量係数Ｃ１は" & Min & "～" & Max & "以内でお願いします。"
+            エラーPro.SetError(下流量係数C1NumBtn, ErrMessage)
 
         Else
             エラーPro.SetError(下流量係数C1NumBtn, Nothing)
@@ -154,8 +154,8 @@ Partial Public Class Form1
             Dim Min As String = CStr(1.7F)
             Dim Max As String = CStr(2.5F)
 
-            Dim ErrMmassge As String = "流量係数Ｃ２は" & Min & "～" & Max & "以内でお願いします。"
-            エラーPro.SetError(下流量係数C2NumBtn, ErrMmassge)
+            Dim ErrMessage As String = "流量係数Ｃ２は" & Min & "～" & Max & "以内でお願いします。"
+            エラーPro.SetError(下流量係数C2NumBtn, ErrMessage)
 
         Else
             エラーPro.SetError(下流量係数C2NumBtn, Nothing)
@@ -171,8 +171,8 @@ Partial Public Class Form1
             Dim Min As String = CStr(0.6F)
             Dim Max As String = CStr(0.95F)
 
-            Dim ErrMmassge As String = "流量係数Ｃ１は" & Min & "～" & Max & "以内でお願いします。"
-            エラーPro.SetError(上流量係数C1NumBtn, ErrMmassge)
+            Dim ErrMessage As String = "流量係数Ｃ１は" & Min & "～" & Max & "以内でお願いします。"
+            エラーPro.SetError(上流量係数C1NumBtn, ErrMessage)
 
         Else
             エラーPro.SetError(上流量係数C1NumBtn, Nothing)
@@ -187,8 +187,8 @@ Partial Public Class Form1
             Dim Min As String = CStr(1.7F)
             Dim Max As String = CStr(2.5F)
 
-            Dim ErrMmassge As String = "流量係数Ｃ２は" & Min & "～" & Max & "以内でお願いします。"
-            エラーPro.SetError(上流量係数C2NumBtn, ErrMmassge)
+            Dim ErrMessage As String = "流量係数Ｃ２は" & Min & "～" & Max & "以内でお願いします。"
+            エラーPro.SetError(上流量係数C2NumBtn, ErrMessage)
 
         Else
             エラーPro.SetError(上流量係数C2NumBtn, Nothing)
@@ -205,8 +205,8 @@ Partial Public Class Form1
             Dim Min As String = CStr(1.7F)
             Dim Max As String = CStr(2.5F)
 
-            Dim ErrMmassge As String = "流量係数Ｃ３は" & Min & "～" & Max & "以内でお願いします。"
-            エラーPro.SetError(流量係数C3NumBtn, ErrMmassge)
+            Dim ErrMessage As String = "流量係数Ｃ３は" & Min & "～" & Max & "以内でお願いします。"
+            エラーPro.SetError(流量係数C3NumBtn, ErrMessage)
 
         Else
             エラーPro.SetError(流量係数C3NumBtn, Nothing)
@@ -224,8 +224,8 @@ Partial Public Class Form1
             Dim Min As String = CStr(1.0F)
             Dim Max As String = CStr(10.0F)
 
-            Dim ErrMmassge As String = "水位上昇ピッチは" & Min & "～" & Max & "以内でお願いします。"
-            エラーPro.SetError(水位上昇NumBtn, ErrMmassge)
+            Dim ErrMessage As String = "水位上昇ピッチは" & Min & "～" & Max & "以内でお願いします。"
+            エラーPro.SetError(水位上昇NumBtn, ErrMessage)
 
         Else
             エラーPro.SetError(水位上昇NumBtn, Nothing)
@@ -241,8 +241,8 @@ Partial Public Class Form1
             Dim Min As String = CStr(0.1F)
             Dim Max As String = CStr(10.0F)
 
-            Dim ErrMmassge As String = "水位許容誤差" & Min & "～" & Max & "以内でお願いします。"
-            エラーPro.SetError(水位許容誤差NumBtn, ErrMmassge)
+            Dim ErrMessage As String = "水位許容誤差" & Min & "～" & Max & "以内でお願いします。"
+            エラーPro.SetError(水位許容誤差NumBtn, ErrMessage)
 
         Else
             エラーPro.SetError(水位許容誤差NumBtn, Nothing)
@@ -463,7 +463,7 @@ Partial Public Class Form1
     ''' Changing this option recalculates pond capacity from the existing level rows at once,
     ''' without waiting for a cell edit.
     ''' </summary>
-    Private Sub 四角睡台RdoBtn_CheckedChanged(sender As Object, e As EventArgs) Handles 四角睡台RdoBtn.CheckedChanged
+    Private Sub 四角錐台RdoBtn_CheckedChanged(sender As Object, e As EventArgs) Handles 四角錐台RdoBtn.CheckedChanged
 
         ' With one row or fewer no recalculation runs.
         If 池形状Table.Rows.Count > 1 Then

@@ -75,11 +75,7 @@ Partial Public Class Form1
     Friend WithEvents Label25 As System.Windows.Forms.Label
     Friend WithEvents Label26 As System.Windows.Forms.Label
     Friend WithEvents Label27 As System.Windows.Forms.Label
-    ''' <summary>
-    ''' Despite its name, 許容放流量 is a GroupBox, not a value. The allowed discharge itself is entered
-    ''' in 許容放流TxtBox.
-    ''' </summary>
-    Friend WithEvents 許容放流量 As System.Windows.Forms.GroupBox
+    Friend WithEvents 許容放流量GrpBox As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
     Friend WithEvents Label28 As System.Windows.Forms.Label
     Friend WithEvents 流量係数C3NumBtn As System.Windows.Forms.NumericUpDown

@@ -50,7 +50,7 @@ Module Module3
                         H = 池形状table.Rows(cnt).Item(1) - 池形状table.Rows(cnt - 1).Item(1)
                         AB = 池形状table.Rows(cnt - 1).Item(2)
                         AT = 池形状table.Rows(cnt).Item(2)
-                        If Form1.四角睡台RdoBtn.Checked = True Then
+                        If Form1.四角錐台RdoBtn.Checked = True Then
                             ' Frustum volume. With AB = 100, AT = 400 and H = 2 it is (100 + 400 +
                             ' 200) × 2 / 3 = 466.7, while the averaged-area branch gives 500.
                             Vol = ((AB + AT + Math.Sqrt(AB * AT)) * H) / 3 '2.0.0.33以降
@@ -158,7 +158,7 @@ Module Module3
             計算結果.放流特性(cnt).F = (TpA - Hbn * Asb * 2) ^ 2
             A2Hsp = 計算結果.放流特性(cnt).F
 
-            If Form1.四角睡台RdoBtn.Checked = True Then '2.0.0.33以降
+            If Form1.四角錐台RdoBtn.Checked = True Then '2.0.0.33以降
                 計算結果.放流特性(cnt).Vol = 計算結果.池容量.容量(mcnt).Vol - Hbn * (A2Hsp + TopA + Math.Sqrt(A2Hsp * TopA)) / 3
             Else
                 計算結果.放流特性(cnt).Vol = 計算結果.池容量.容量(mcnt).Vol - ((TopA + A2Hsp) / 2) * Hbn '2.0.0.32と前の計算
@@ -368,7 +368,7 @@ Module Module3
         Dim 半径 As Single
         Dim マリ高 As Single
         Dim マリ高1 As Single
-        Dim 半径する As Single
+        Dim 弦長 As Single
         Dim 角度r As Single
         Dim AB2 As Single
         Dim PI As Double
@@ -388,17 +388,17 @@ Module Module3
                 マリ高1 = 半径 - マリ高
                 角度s = System.Math.Asin(マリ高1 / 半径) '→弧度法で求められるので変換
                 角度r = CType((PI - (角度s * 2)), Single)
-                半径する = CType((マリ高1 / System.Math.Tan(角度s)) * 2, Single) '通常の2分の1の変わりないと面積オーバー
+                弦長 = CType((マリ高1 / System.Math.Tan(角度s)) * 2, Single) '通常の2分の1の変わりないと面積オーバー
                 AB2 = CType(((半径 ^ 2) * PI * 角度r) / (2 * PI), Single)
-                AB = AB2 - ((半径する * マリ高1) / 2)
+                AB = AB2 - ((弦長 * マリ高1) / 2)
             Case 半径
                 AB = CType((半径 ^ 2) * PI / 2, Single)
             Case Is < φ
                 マリ高1 = マリ高 - 半径
                 角度s = System.Math.Asin(マリ高1 / 半径) '→弧度法で求められるので変換
                 角度r = CType((PI - (角度s * 2)), Single)
-                半径する = CType((マリ高1 / System.Math.Tan(角度s)) * 2, Single) '通常の2分の1の変わりないと面積オーバー
-                AB2 = CType(((半径 ^ 2) * PI * 角度r) / (2 * PI) - ((半径する * マリ高1) / 2), Single)
+                弦長 = CType((マリ高1 / System.Math.Tan(角度s)) * 2, Single) '通常の2分の1の変わりないと面積オーバー
+                AB2 = CType(((半径 ^ 2) * PI * 角度r) / (2 * PI) - ((弦長 * マリ高1) / 2), Single)
                 ' Between the radius and the diameter, the area is the full circle minus the dry
                 ' segment above the water.
                 AB = CType((半径 ^ 2) * PI - AB2, Single)

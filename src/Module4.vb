@@ -18,8 +18,8 @@ Module Module4
         Dim idx1, idx2, j, m As Integer
         Dim BottQo, TopQo As Single
         Dim KoQo, InPrevQ, InQ, OutpreQ, Qoutput As Single
-        Dim MaxInQ, MaxOutQ As Single
-        Dim CalcLaim As Integer
+        Dim MaxInQ, MaxVol As Single
+        Dim CalcLimit As Integer
         Dim Fs As Double
         Dim Hpre, Hnext As Double
         Dim Hpre2 As Double
@@ -35,12 +35,12 @@ Module Module4
         RainIdx = 計算条件.降雨条件.降雨継続時間 * 60
         ' Steps from start to cutoff, plus the initial row, e.g. cutoff 24 h at 10 min spacing
         ' gives 24*6+1 = 145.
-        CalcLaim = 計算条件.降雨条件.計算打切時間 * (60 / 計算条件.降雨条件.計算時間間隔) + 1
+        CalcLimit = 計算条件.降雨条件.計算打切時間 * (60 / 計算条件.降雨条件.計算時間間隔) + 1
         Inc = 計算条件.降雨条件.計算時間間隔 * 60
         貯留量計算 = True
 
         ' ReDim without Preserve zeroes every row, so flows and volume left unwritten stay 0.
-        ReDim 計算結果.貯留量(CalcLaim)
+        ReDim 計算結果.貯留量(CalcLimit)
 
         '初期条件
 
@@ -60,9 +60,9 @@ Module Module4
         計算結果.貯留量(j).Vol = 0
 
         MaxInQ = 計算結果.貯留量(j).BotmOrQo + 計算結果.貯留量(j).TopOrQo
-        MaxOutQ = 計算結果.貯留量(j).Qo
+        MaxVol = 計算結果.貯留量(j).Vol
 
-        For j = 0 To CalcLaim - 1
+        For j = 0 To CalcLimit - 1
 
             ' RTime is in minutes and RainIdx converts the rain duration to minutes. Past the
             ' rain's end, inflow is taken as zero.
@@ -196,9 +196,8 @@ Module Module4
                 MaxInQ = 計算結果.貯留量(j + 1).QIn
                 計算結果.MaxIdx.QinMaxidx = j + 1
             End If
-            ' MaxOutQ holds the peak stored volume, not outflow.
-            If 計算結果.貯留量(j + 1).Vol > MaxOutQ Then
-                MaxOutQ = 計算結果.貯留量(j + 1).Vol
+            If 計算結果.貯留量(j + 1).Vol > MaxVol Then
+                MaxVol = 計算結果.貯留量(j + 1).Vol
                 計算結果.MaxIdx.QoutMaxidx = j + 1
             End If
 
@@ -212,7 +211,7 @@ Module Module4
         Next j
 
         ' Rows left after an early stop get only times and the empty-pond level and area.
-        For m = j To CalcLaim - 1
+        For m = j To CalcLimit - 1
             計算結果.貯留量(m + 1).RTime = (m + 1) * 計算条件.降雨条件.計算時間間隔
             計算結果.貯留量(m + 1).RHour = 計算結果.貯留量(m + 1).RTime \ 60
             計算結果.貯留量(m + 1).RMine = _

@@ -15,7 +15,7 @@ Public Class InputTests
                    f.降雨強度補正NumBtn.Value = 1.2D
                    f.上オリフィスChkBox.Checked = True
                    f.上オリフィス敷高TxtBox.Text = "11"
-                   f.四角睡台簡易RdoBtn.Checked = True
+                   f.四角錐台簡易RdoBtn.Checked = True
                    f.水位上昇NumBtn.Value = 5
                    f.新規ToolStrip1.PerformClick()
                    For Each t In {f.調整池名TxtBox, f.降雨強度式aTxtBox, f.降雨強度式bTxtBox, f.許容放流TxtBox, f.下オリフィス敷高TxtBox,
@@ -23,7 +23,7 @@ Public Class InputTests
                        Assert.Equal("", t.Text)
                    Next
                    Assert.Equal(0, f.降雨強度種類CmbBox.SelectedIndex)
-                   Assert.True(f.指数形式ChkBox.Checked And f.短時降雨式RdoBtn.Checked And f.前方波形RdoBtn.Checked And f.四角睡台RdoBtn.Checked)
+                   Assert.True(f.指数形式ChkBox.Checked And f.短時降雨式RdoBtn.Checked And f.前方波形RdoBtn.Checked And f.四角錐台RdoBtn.Checked)
                    Assert.False(f.上オリフィスChkBox.Checked)
                    Assert.Equal({1D, 1D, 10D, 1D, 0.7D, 1.8D, 1.8D, 10D, 1D},
                                 {f.降雨強度補正NumBtn.Value, f.降雨継続時間NumBtn.Value, f.計算時間間隔NumBtn.Value, f.計算打切時間NumBtn.Value,
@@ -93,7 +93,7 @@ Public Class InputTests
                    Next
                    ' Frustum (100 + 400 + 200) × 2 / 3, then a prism of 400 × 1.
                    Assert.Equal({0, 466.667, 866.667}, t.Rows.Cast(Of DataRow).Take(3).Select(Function(r) Math.Round(CDbl(r(3)), 3)))
-                   f.四角睡台簡易RdoBtn.Checked = True
+                   f.四角錐台簡易RdoBtn.Checked = True
                    Assert.Equal({0, 500.0, 900.0}, t.Rows.Cast(Of DataRow).Take(3).Select(Function(r) CDbl(r(3))))
                    Assert.Empty(Ui.表示)
 
