@@ -286,7 +286,7 @@ Partial Public Class Form1
         If OpenFileDialog1.ShowDialog() <> DialogResult.Cancel Then
             If BinaryRead(計算条件, OpenFileDialog1.FileName) = True Then
                 ' Filereadflg is True only while Dataget fills the controls and is cleared again
-                ' at 269.
+                ' at the end of this handler.
                 Filereadflg = True
                 'データセットをウィンドウ上に描画
                 Dataget()
@@ -357,7 +357,7 @@ Partial Public Class Form1
     Private Sub 印刷プレビューToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 印刷プレビューToolStripMenuItem1.Click
         Dim PreviewDlg As New Form3
         If DataCheck() = True Then
-            ' Only a title edit (Titlechangeflg, set at 636) re-reads the controls. Otherwise the
+            ' Only a title edit (Titlechangeflg, set by the pond name box) re-reads the controls. Otherwise the
             ' preview uses 計算条件 as captured by the last calculation run.
             If Titlechangeflg = True Then ' Form3-2から波形変換されていれば常にデータセットする            
                 'ウィンドウ上に描画されたデータをデータセットに取り込み
@@ -366,7 +366,7 @@ Partial Public Class Form1
             End If
             If PreviewDlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' PreviewCallflg is True only while the preview dialog is open. It is cleared at
-                ' 344 even when Form3 is cancelled.
+                ' the end of this handler, also when Form3 is cancelled.
                 PreviewCallflg = True
                 ' Sizes the preview to the primary screen's bounds, whichever screen the form is
                 ' on.
