@@ -282,7 +282,7 @@ Partial Public Class Form1
     End Sub
     '開く操作
     Private Sub 開くToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 開くToolStripMenuItem1.Click
-        OpenFileDialog1.Filter = "ファイル形式(*.cho)|*.cho"
+        OpenFileDialog1.Filter = Class1.拡張子
         If OpenFileDialog1.ShowDialog() <> DialogResult.Cancel Then
             If BinaryRead(計算条件, OpenFileDialog1.FileName) = True Then
                 ' Filereadflg is True only while Dataget fills the controls and is cleared again
@@ -310,7 +310,7 @@ Partial Public Class Form1
             Dataset(False)
             Dim SaveDlgflg As Boolean
             If String.IsNullOrEmpty(Filename) Then
-                SaveFileDialog1.Filter = "ファイル形式(*.cho)|*.cho"
+                SaveFileDialog1.Filter = Class1.拡張子
                 SaveDlgflg = False
                 If SaveFileDialog1.ShowDialog() <> DialogResult.Cancel Then
                     BinaryWrite(計算条件, SaveFileDialog1.FileName, SaveDlgflg)
@@ -326,7 +326,7 @@ Partial Public Class Form1
         If DataCheck() = True Then
             'ウィンドウ上に描画されたデータをデータセットに取り込み
             Dataset(False)
-            SaveFileDialog1.Filter = "ファイル形式(*.cho)|*.cho"
+            SaveFileDialog1.Filter = Class1.拡張子
             Dim SaveDlgflg As Boolean = True
             If SaveFileDialog1.ShowDialog() <> DialogResult.Cancel Then
                 SaveDlgflg = False

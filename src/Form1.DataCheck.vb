@@ -94,12 +94,12 @@ Partial Public Class Form1
             TabControl1.SelectedIndex = 0
             降雨強度式aTxtBox.Focus()
             Return False
-        ElseIf 降雨強度式bTxtBox.Text = "" And 降雨強度種類CmbBox.SelectedIndex <> 2 Then
+        ElseIf 降雨強度式bTxtBox.Text = "" And 降雨強度種類CmbBox.SelectedIndex <> Class1.シャーマン式 Then
             MsgBox("降雨強度式の値がありません")
             TabControl1.SelectedIndex = 0
             降雨強度式bTxtBox.Focus()
             Return False
-        ElseIf (降雨強度種類CmbBox.SelectedIndex = 0 Or 降雨強度種類CmbBox.SelectedIndex = 2) AndAlso 降雨強度式n1TxtBox.Text = "" Then
+        ElseIf (降雨強度種類CmbBox.SelectedIndex = Class1.君島式 Or 降雨強度種類CmbBox.SelectedIndex = Class1.シャーマン式) AndAlso 降雨強度式n1TxtBox.Text = "" Then
             MsgBox("降雨強度式の値がありません")
             TabControl1.SelectedIndex = 0
             降雨強度式n1TxtBox.Focus()
@@ -107,7 +107,7 @@ Partial Public Class Form1
         End If
         ' And binds tighter than Or, so this reads (type 0 And exponential) Or (type 2 And
         ' exponential); n2 is demanded only in exponential form.
-        If (降雨強度種類CmbBox.SelectedIndex = 0 And 指数形式ChkBox.Checked = True Or 降雨強度種類CmbBox.SelectedIndex = 2 And 指数形式ChkBox.Checked = True) Then
+        If (降雨強度種類CmbBox.SelectedIndex = Class1.君島式 And 指数形式ChkBox.Checked = True Or 降雨強度種類CmbBox.SelectedIndex = Class1.シャーマン式 And 指数形式ChkBox.Checked = True) Then
             If 降雨強度式n2TxtBox.Text = "" Then
                 MsgBox("降雨強度式の値がありません")
                 TabControl1.SelectedIndex = 0
@@ -228,17 +228,17 @@ Partial Public Class Form1
             TabControl1.SelectedIndex = 1
             下オリフィス敷高TxtBox.Focus()
             Return False
-        ElseIf 下オリフィス形状CmbBox.SelectedIndex = 0 And 下オリフィス幅TxtBox.Text = "" Then
+        ElseIf 下オリフィス形状CmbBox.SelectedIndex = Class1.矩形オリフィス And 下オリフィス幅TxtBox.Text = "" Then
             MsgBox("下段オリフィス幅の値がありません")
             TabControl1.SelectedIndex = 1
             下オリフィス幅TxtBox.Focus()
             Return False
-        ElseIf 下オリフィス形状CmbBox.SelectedIndex = 0 And 下オリフィス高TxtBox.Text = "" Then
+        ElseIf 下オリフィス形状CmbBox.SelectedIndex = Class1.矩形オリフィス And 下オリフィス高TxtBox.Text = "" Then
             MsgBox("下段オリフィス高の値がありません")
             TabControl1.SelectedIndex = 1
             下オリフィス高TxtBox.Focus()
             Return False
-        ElseIf 下オリフィス形状CmbBox.SelectedIndex = 1 And 下オリフィス径TxtBox.Text = "" Then
+        ElseIf 下オリフィス形状CmbBox.SelectedIndex = Class1.円形オリフィス And 下オリフィス径TxtBox.Text = "" Then
             MsgBox("下段オリフィス直径の値がありません")
             TabControl1.SelectedIndex = 1
             下オリフィス径TxtBox.Focus()
@@ -258,17 +258,17 @@ Partial Public Class Form1
             TabControl1.SelectedIndex = 1
             上オリフィス敷高TxtBox.Focus()
             Return False
-        ElseIf 上オリフィスChkBox.Checked = True And 上オリフィス形状CmbBox.SelectedIndex = 0 And 上オリフィス幅TxtBox.Text = "" Then
+        ElseIf 上オリフィスChkBox.Checked = True And 上オリフィス形状CmbBox.SelectedIndex = Class1.矩形オリフィス And 上オリフィス幅TxtBox.Text = "" Then
             MsgBox("上段オリフィス幅の値がありません")
             TabControl1.SelectedIndex = 1
             上オリフィス幅TxtBox.Focus()
             Return False
-        ElseIf 上オリフィスChkBox.Checked = True And 上オリフィス形状CmbBox.SelectedIndex = 0 And 上オリフィス高TxtBox.Text = "" Then
+        ElseIf 上オリフィスChkBox.Checked = True And 上オリフィス形状CmbBox.SelectedIndex = Class1.矩形オリフィス And 上オリフィス高TxtBox.Text = "" Then
             MsgBox("上段オリフィス高の値がありません")
             TabControl1.SelectedIndex = 1
             上オリフィス高TxtBox.Focus()
             Return False
-        ElseIf 上オリフィスChkBox.Checked = True And 上オリフィス形状CmbBox.SelectedIndex = 1 And 上オリフィス径TxtBox.Text = "" Then
+        ElseIf 上オリフィスChkBox.Checked = True And 上オリフィス形状CmbBox.SelectedIndex = Class1.円形オリフィス And 上オリフィス径TxtBox.Text = "" Then
             MsgBox("上段オリフィス直径の値がありません")
             TabControl1.SelectedIndex = 1
             上オリフィス径TxtBox.Focus()

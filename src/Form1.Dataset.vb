@@ -60,7 +60,7 @@ Partial Public Class Form1
             計算条件.オリフィス(0).HL = 下オリフィス敷高TxtBox.Text
             ' Type 0 takes width and height and zeroes the diameter; any other type takes only the
             ' diameter. Exactly one set of dimensions is nonzero.
-            If 計算条件.オリフィス(0).Type = 0 Then
+            If 計算条件.オリフィス(0).Type = Class1.矩形オリフィス Then
                 計算条件.オリフィス(0).BL = 下オリフィス幅TxtBox.Text
                 計算条件.オリフィス(0).DL = 下オリフィス高TxtBox.Text
                 計算条件.オリフィス(0).φ = 0
@@ -77,7 +77,7 @@ Partial Public Class Form1
             If 上オリフィスChkBox.Checked = True Then
                 計算条件.オリフィス(1).Type = 上オリフィス形状CmbBox.SelectedIndex
                 計算条件.オリフィス(1).HL = 上オリフィス敷高TxtBox.Text
-                If 計算条件.オリフィス(1).Type = 0 Then
+                If 計算条件.オリフィス(1).Type = Class1.矩形オリフィス Then
                     計算条件.オリフィス(1).BL = 上オリフィス幅TxtBox.Text
                     計算条件.オリフィス(1).DL = 上オリフィス高TxtBox.Text
                     計算条件.オリフィス(1).φ = 0
@@ -177,7 +177,7 @@ Partial Public Class Form1
         下オリフィス敷高TxtBox.Text = 計算条件.オリフィス(0).HL
         ' The boxes unused by the stored shape are emptied so an old value cannot be read back by
         ' Dataset.
-        If 計算条件.オリフィス(0).Type = 0 Then
+        If 計算条件.オリフィス(0).Type = Class1.矩形オリフィス Then
             下オリフィス幅TxtBox.Text = 計算条件.オリフィス(0).BL
             下オリフィス高TxtBox.Text = 計算条件.オリフィス(0).DL
             下オリフィス径TxtBox.Text = ""
@@ -194,7 +194,7 @@ Partial Public Class Form1
         ' sill height box is left as it was.
         If 計算条件.UperOriflg = True Then
             上オリフィス敷高TxtBox.Text = 計算条件.オリフィス(1).HL
-            If 計算条件.オリフィス(1).Type = 0 Then
+            If 計算条件.オリフィス(1).Type = Class1.矩形オリフィス Then
                 上オリフィス幅TxtBox.Text = 計算条件.オリフィス(1).BL
                 上オリフィス高TxtBox.Text = 計算条件.オリフィス(1).DL
                 上オリフィス径TxtBox.Text = ""

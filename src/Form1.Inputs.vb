@@ -54,14 +54,14 @@ Partial Public Class Form1
     Private Sub 降雨強度補正NumBtn_ValueChanged(sender As Object, e As EventArgs) Handles 降雨強度補正NumBtn.ValueChanged
 
         ' Both comparisons are inclusive, so a value sitting exactly on the control's Minimum or
-        ' Maximum is flagged too. The limits in the message are fixed text and are not read from
-        ' the control, so keep them in step with the designer ranges.
+        ' Maximum is flagged too. The limits in the message are Class1's constants and are not read
+        ' from the control, so keep them in step with the designer ranges.
         If 降雨強度補正NumBtn.Value <= 降雨強度補正NumBtn.Minimum Or _
            降雨強度補正NumBtn.Value >= 降雨強度補正NumBtn.Maximum Then
 
             ' "0.00" shows the limits as "0.10" and "2.00".
-            Dim Min As String = Format(0.1F, "0.00")
-            Dim Max As String = Format(2.0F, "0.00")
+            Dim Min As String = Format(Class1.降雨強度補正Min, "0.00")
+            Dim Max As String = Format(Class1.降雨強度補正Max, "0.00")
 
             Dim ErrMessage As String = "降雨強度式の補正は" & Min & "～" & Max & "以下でお願いします。"
             エラーPro.SetError(降雨強度補正NumBtn, ErrMessage)
@@ -77,8 +77,8 @@ Partial Public Class Form1
         If 降雨継続時間NumBtn.Value <= 降雨継続時間NumBtn.Minimum Or _
            降雨継続時間NumBtn.Value >= 降雨継続時間NumBtn.Maximum Then
 
-            Dim Min As String = CStr(1) & "時間"
-            Dim Max As String = CStr(48) & "時間"
+            Dim Min As String = CStr(Class1.降雨継続時間Min) & "時間"
+            Dim Max As String = CStr(Class1.降雨継続時間Max) & "時間"
 
             Dim ErrMessage As String = "降雨継続時間は" & Min & "～" & Max & "以内でお願いします。"
             エラーPro.SetError(降雨継続時間NumBtn, ErrMessage)
@@ -94,8 +94,8 @@ Partial Public Class Form1
         If 計算時間間隔NumBtn.Value <= 計算時間間隔NumBtn.Minimum Or _
            計算時間間隔NumBtn.Value >= 計算時間間隔NumBtn.Maximum Then
 
-            Dim Min As String = CStr(1) & "分"
-            Dim Max As String = CStr(60) & "分"
+            Dim Min As String = CStr(Class1.計算時間間隔Min) & "分"
+            Dim Max As String = CStr(Class1.計算時間間隔Max) & "分"
 
             Dim ErrMessage As String = "計算時間間隔は" & Min & "～" & Max & "以内でお願いします。"
             エラーPro.SetError(計算時間間隔NumBtn, ErrMessage)
@@ -111,8 +111,8 @@ Partial Public Class Form1
         If 計算打切時間NumBtn.Value <= 計算打切時間NumBtn.Minimum Or _
            計算打切時間NumBtn.Value >= 計算打切時間NumBtn.Maximum Then
 
-            Dim Min As String = CStr(1) & "時間"
-            Dim Max As String = CStr(72) & "時間"
+            Dim Min As String = CStr(Class1.計算打切時間Min) & "時間"
+            Dim Max As String = CStr(Class1.計算打切時間Max) & "時間"
 
             Dim ErrMessage As String = "計算打切り時間は" & Min & "～" & Max & "以内でお願いします。"
             エラーPro.SetError(計算打切時間NumBtn, ErrMessage)
@@ -131,9 +131,9 @@ Partial Public Class Form1
            下流量係数C1NumBtn.Value >= 下流量係数C1NumBtn.Maximum Then
 
             ' CStr follows the current culture, so the decimal separator in the message can differ
-            ' by locale; 0.6F prints as "0.6".
-            Dim Min As String = CStr(0.6F)
-            Dim Max As String = CStr(0.95F)
+            ' by locale; 0.6 prints as "0.6".
+            Dim Min As String = CStr(Class1.流量係数C1min)
+            Dim Max As String = CStr(Class1.流量係数C1Max)
 
             Dim ErrMessage As String = "流量係数Ｃ１は" & Min & "～" & Max & "以内でお願いします。"
             エラーPro.SetError(下流量係数C1NumBtn, ErrMessage)
@@ -151,8 +151,8 @@ Partial Public Class Form1
         If 下流量係数C2NumBtn.Value <= 下流量係数C2NumBtn.Minimum Or _
            下流量係数C2NumBtn.Value >= 下流量係数C2NumBtn.Maximum Then
 
-            Dim Min As String = CStr(1.7F)
-            Dim Max As String = CStr(2.5F)
+            Dim Min As String = CStr(Class1.流量係数C2min)
+            Dim Max As String = CStr(Class1.流量係数C2Max)
 
             Dim ErrMessage As String = "流量係数Ｃ２は" & Min & "～" & Max & "以内でお願いします。"
             エラーPro.SetError(下流量係数C2NumBtn, ErrMessage)
@@ -168,8 +168,8 @@ Partial Public Class Form1
         If 上流量係数C1NumBtn.Value <= 上流量係数C1NumBtn.Minimum Or _
            上流量係数C1NumBtn.Value >= 上流量係数C1NumBtn.Maximum Then
 
-            Dim Min As String = CStr(0.6F)
-            Dim Max As String = CStr(0.95F)
+            Dim Min As String = CStr(Class1.流量係数C1min)
+            Dim Max As String = CStr(Class1.流量係数C1Max)
 
             Dim ErrMessage As String = "流量係数Ｃ１は" & Min & "～" & Max & "以内でお願いします。"
             エラーPro.SetError(上流量係数C1NumBtn, ErrMessage)
@@ -184,8 +184,8 @@ Partial Public Class Form1
         If 上流量係数C2NumBtn.Value <= 上流量係数C2NumBtn.Minimum Or _
            上流量係数C2NumBtn.Value >= 上流量係数C2NumBtn.Maximum Then
 
-            Dim Min As String = CStr(1.7F)
-            Dim Max As String = CStr(2.5F)
+            Dim Min As String = CStr(Class1.流量係数C2min)
+            Dim Max As String = CStr(Class1.流量係数C2Max)
 
             Dim ErrMessage As String = "流量係数Ｃ２は" & Min & "～" & Max & "以内でお願いします。"
             エラーPro.SetError(上流量係数C2NumBtn, ErrMessage)
@@ -202,8 +202,8 @@ Partial Public Class Form1
         If 流量係数C3NumBtn.Value <= 流量係数C3NumBtn.Minimum Or _
            流量係数C3NumBtn.Value >= 流量係数C3NumBtn.Maximum Then
 
-            Dim Min As String = CStr(1.7F)
-            Dim Max As String = CStr(2.5F)
+            Dim Min As String = CStr(Class1.流量係数C3min)
+            Dim Max As String = CStr(Class1.流量係数C3Max)
 
             Dim ErrMessage As String = "流量係数Ｃ３は" & Min & "～" & Max & "以内でお願いします。"
             エラーPro.SetError(流量係数C3NumBtn, ErrMessage)
@@ -220,9 +220,9 @@ Partial Public Class Form1
         If 水位上昇NumBtn.Value <= 水位上昇NumBtn.Minimum Or _
            水位上昇NumBtn.Value >= 水位上昇NumBtn.Maximum Then
 
-            ' CStr(1.0F) gives "1" and CStr(10.0F) gives "10", so this message shows no decimals.
-            Dim Min As String = CStr(1.0F)
-            Dim Max As String = CStr(10.0F)
+            ' The Single limits 1.0 and 10.0 give "1" and "10", so this message shows no decimals.
+            Dim Min As String = CStr(Class1.水位上昇Min)
+            Dim Max As String = CStr(Class1.水位上昇Max)
 
             Dim ErrMessage As String = "水位上昇ピッチは" & Min & "～" & Max & "以内でお願いします。"
             エラーPro.SetError(水位上昇NumBtn, ErrMessage)
@@ -238,8 +238,8 @@ Partial Public Class Form1
         If 水位許容誤差NumBtn.Value <= 水位許容誤差NumBtn.Minimum Or _
            水位許容誤差NumBtn.Value >= 水位許容誤差NumBtn.Maximum Then
 
-            Dim Min As String = CStr(0.1F)
-            Dim Max As String = CStr(10.0F)
+            Dim Min As String = CStr(Class1.許容誤差Min)
+            Dim Max As String = CStr(Class1.許容誤差Max)
 
             Dim ErrMessage As String = "水位許容誤差" & Min & "～" & Max & "以内でお願いします。"
             エラーPro.SetError(水位許容誤差NumBtn, ErrMessage)
@@ -333,7 +333,7 @@ Partial Public Class Form1
         ' The indices follow the item order in 降雨強度式CmbBoxIn. Every case clears a, so switching
         ' the formula type discards typed coefficients.
         Select Case 降雨強度種類CmbBox.SelectedIndex
-            Case 0 ''君島式
+            Case Class1.君島式
                 降雨強度式aTxtBox.Text = ""
                 降雨強度式bTxtBox.Visible = True
                 降雨強度式bTxtBox.Text = ""
@@ -355,7 +355,7 @@ Partial Public Class Form1
                     降雨強度式n2TxtBox.Visible = False
                 End If
             ' Talbot has no exponent input, so n1 and n2 are fixed at 1 and hidden.
-            Case 1 ''タルボット式
+            Case Class1.タルボット式
                 降雨強度式aTxtBox.Text = ""
                 降雨強度式bTxtBox.Visible = True
                 降雨強度式bTxtBox.Text = ""
@@ -372,7 +372,7 @@ Partial Public Class Form1
                 指数形式ChkBox.Visible = False
 
             ' Sherman has no b term, so b is set to 0 and hidden along with the plus sign.
-            Case 2 ''シャーマン式
+            Case Class1.シャーマン式
                 降雨強度式aTxtBox.Text = ""
                 降雨強度式bTxtBox.Text = 0
                 降雨強度式bTxtBox.Visible = False
@@ -395,7 +395,7 @@ Partial Public Class Form1
                 End If
 
             ' n1 = 1 and n2 = 2 give the exponent 1/2 that matches the √t label.
-            Case 3 ''久野・石黒式
+            Case Class1.久野石黒式
                 降雨強度式aTxtBox.Text = ""
                 降雨強度式bTxtBox.Visible = True
                 降雨強度式bTxtBox.Text = ""
@@ -419,7 +419,7 @@ Partial Public Class Form1
 
         ' Index 0 is the rectangle using width and height; any other index uses the diameter. The
         ' inputs of the unused shape are cleared so stale dimensions are not kept.
-        If CInt(下オリフィス形状CmbBox.SelectedIndex) = 0 Then '矩形
+        If 下オリフィス形状CmbBox.SelectedIndex = Class1.矩形オリフィス Then
             下オリフィス幅TxtBox.Enabled = True
             下オリフィス高TxtBox.Enabled = True
             下オリフィス径TxtBox.Text = ""
@@ -439,7 +439,7 @@ Partial Public Class Form1
     ''上オリフィス
     Private Sub 上オリフィス形状CmbBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles 上オリフィス形状CmbBox.SelectedIndexChanged
 
-        If CInt(上オリフィス形状CmbBox.SelectedIndex) = 0 Then '矩形
+        If 上オリフィス形状CmbBox.SelectedIndex = Class1.矩形オリフィス Then
             上オリフィス幅TxtBox.Enabled = True
             上オリフィス高TxtBox.Enabled = True
             上オリフィス径TxtBox.Text = ""

@@ -182,30 +182,30 @@ Module Module3
         '水位を減じて戻し値を０～４とする
 
         If 水位 <= 計算条件.オリフィス(OrIdx).HL Then
-            水位範囲判定 = 0 'h1<HLはNGなので判定対象外
-        ElseIf 計算条件.オリフィス(OrIdx).Type = 0 Then '矩形の時
+            水位範囲判定 = Class1.水位範囲Zer 'h1<HLはNGなので判定対象外
+        ElseIf 計算条件.オリフィス(OrIdx).Type = Class1.矩形オリフィス Then
             ' Bands are set by depth over the invert in multiples of the opening height: up to 1.2
             ' is weir flow, 1.2–1.8 is transition, from 1.8 up to HWL is orifice flow, and above
             ' HWL the spillway is added. A level above HWL still returns 1 or 2 while inside those
             ' bands, so spillway flow only counts once past 1.8.
             If 水位 <= 計算条件.オリフィス(OrIdx).HL + (計算条件.オリフィス(OrIdx).DL * 1.2) Then
-                水位範囲判定 = 1
+                水位範囲判定 = Class1.水位範囲Min
             ElseIf 水位 > 計算条件.オリフィス(OrIdx).HL + (計算条件.オリフィス(OrIdx).DL * 1.2) And 水位 < 計算条件.オリフィス(OrIdx).HL + (計算条件.オリフィス(OrIdx).DL * 1.8) Then
-                水位範囲判定 = 2
+                水位範囲判定 = Class1.水位範囲Mid
             ElseIf 水位 >= 計算条件.オリフィス(OrIdx).HL + (計算条件.オリフィス(OrIdx).DL * 1.8) And 水位 <= 計算条件.洪水吐.HWL Then
-                水位範囲判定 = 3
+                水位範囲判定 = Class1.水位範囲Max
             ElseIf 水位 > 計算条件.洪水吐.HWL Then
-                水位範囲判定 = 4
+                水位範囲判定 = Class1.水位範囲Ovr
             End If
         Else '矩形オリフィス以外の時（管渠、円形オリフィス）
             If 水位 <= 計算条件.オリフィス(OrIdx).HL + (計算条件.オリフィス(OrIdx).φ * 1.2) Then
-                水位範囲判定 = 1
+                水位範囲判定 = Class1.水位範囲Min
             ElseIf 水位 > 計算条件.オリフィス(OrIdx).HL + (計算条件.オリフィス(OrIdx).φ * 1.2) And 水位 < 計算条件.オリフィス(OrIdx).HL + (計算条件.オリフィス(OrIdx).φ * 1.8) Then
-                水位範囲判定 = 2
+                水位範囲判定 = Class1.水位範囲Mid
             ElseIf 水位 >= 計算条件.オリフィス(OrIdx).HL + (計算条件.オリフィス(OrIdx).φ * 1.8) And 水位 <= 計算条件.洪水吐.HWL Then
-                水位範囲判定 = 3
+                水位範囲判定 = Class1.水位範囲Max
             ElseIf 水位 > 計算条件.洪水吐.HWL Then
-                水位範囲判定 = 4
+                水位範囲判定 = Class1.水位範囲Ovr
             End If
         End If
     End Function
@@ -218,10 +218,10 @@ Module Module3
     Public Sub 放流量計算(ByRef 計算条件 As Class1.計算条件, ByVal 水位 As Double, ByVal 水位範囲1 As Int32, ByVal 水位範囲2 As Int32, ByRef BotmOrQo As Single, ByRef TopOrQo As Single, ByRef KoQo As Single)
 
         ' This is 2g, used as √(2g·head).
-        Const g As Single = 9.8 * 2 '9.8*2=19.6
+        Const g As Single = Class1.重力加速度 * 2 '9.8*2=19.6
         Dim BotmOr_HL, BotmOr_BL, BotmOr_DL, BotmOr_C1, BotmOr_C2, BotmOr_Φ, KoA As Single
         BotmOr_HL = 計算条件.オリフィス(0).HL
-        If 計算条件.オリフィス(0).Type = 0 Then
+        If 計算条件.オリフィス(0).Type = Class1.矩形オリフィス Then
             BotmOr_BL = 計算条件.オリフィス(0).BL
             BotmOr_DL = 計算条件.オリフィス(0).DL
         Else
@@ -235,11 +235,11 @@ Module Module3
         Dim KouC3 As Single = 計算条件.洪水吐.C3
 
         Select Case 水位範囲1
-            Case 0 'h<=h1の時
+            Case Class1.水位範囲Zer 'h<=h1の時
                 BotmOrQo = 0
                 KoQo = 0
-            Case 1 'h1<h<=h1+0.2dl
-                If 計算条件.オリフィス(0).Type = 0 Then '矩形の時
+            Case Class1.水位範囲Min 'h1<h<=h1+0.2dl
+                If 計算条件.オリフィス(0).Type = Class1.矩形オリフィス Then
                     BotmOrQo = CType(BotmOr_C2 * BotmOr_BL * ((水位 - BotmOr_HL) ^ 1.5), Single)
                 Else ' 円形の時
                     Dim bA As Single = 円形通水断面計算(BotmOr_HL, BotmOr_Φ, 水位)
@@ -247,9 +247,9 @@ Module Module3
                     BotmOrQo = CType(BotmOr_C2 * bA * (((水位 - BotmOr_HL) ^ 1.5) / (水位 - BotmOr_HL)), Single)
                 End If
                 KoQo = 0
-            Case 2 'h1+0.2dl<h<h1+0.8dl
+            Case Class1.水位範囲Mid 'h1+0.2dl<h<h1+0.8dl
                 Dim h1, f1, h2, f2, FLine As Double
-                If 計算条件.オリフィス(0).Type = 0 Then '矩形の時
+                If 計算条件.オリフィス(0).Type = Class1.矩形オリフィス Then
                     h1 = BotmOr_HL + BotmOr_DL * 1.2
                     f1 = BotmOr_C2 * BotmOr_BL * ((h1 - BotmOr_HL) ^ 1.5)
                     h2 = BotmOr_HL + BotmOr_DL * 1.8
@@ -267,8 +267,8 @@ Module Module3
                 FLine = (f2 - f1) / (h2 - h1)
                 BotmOrQo = CType(f1 + (水位 - h1) * FLine, Single)
                 KoQo = 0
-            Case 3 'h1 + 0.8dl <= h <= Hwl
-                If 計算条件.オリフィス(0).Type = 0 Then '矩形の時
+            Case Class1.水位範囲Max 'h1 + 0.8dl <= h <= Hwl
+                If 計算条件.オリフィス(0).Type = Class1.矩形オリフィス Then
                     ' Orifice flow, with the head measured to the opening centre HL + DL/2. For B
                     ' 0.5, D 0.3, C1 0.6, HL 10 and level 11: 0.6 × 0.3 × 0.5 × √(19.6 × 0.85) ≈
                     ' 0.367.
@@ -279,8 +279,8 @@ Module Module3
                 End If
 
                 KoQo = 0
-            Case 4 '洪水吐き越流部での計算(下部)
-                If 計算条件.オリフィス(0).Type = 0 Then '矩形の時
+            Case Class1.水位範囲Ovr '洪水吐き越流部での計算(下部)
+                If 計算条件.オリフィス(0).Type = Class1.矩形オリフィス Then
                     BotmOrQo = CType(BotmOr_C1 * BotmOr_DL * BotmOr_BL * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_DL / 2)), Single)
                 Else ' 円形オリフィスの時
                     Dim bA As Single = 円形通水断面計算(BotmOr_HL, BotmOr_Φ, 水位)
@@ -296,7 +296,7 @@ Module Module3
             ' The upper orifice reuses the BotmOr_ locals after the lower result is stored, and no
             ' spillway term is added here.
             BotmOr_HL = 計算条件.オリフィス(1).HL
-            If 計算条件.オリフィス(1).Type = 0 Then
+            If 計算条件.オリフィス(1).Type = Class1.矩形オリフィス Then
                 BotmOr_BL = 計算条件.オリフィス(1).BL
                 BotmOr_DL = 計算条件.オリフィス(1).DL
             Else
@@ -307,19 +307,19 @@ Module Module3
             BotmOr_C2 = 計算条件.オリフィス(1).C2
 
             Select Case 水位範囲2
-                Case 0
+                Case Class1.水位範囲Zer
                     TopOrQo = 0
-                Case 1 '矩形の時
+                Case Class1.水位範囲Min '矩形の時
 
-                    If 計算条件.オリフィス(1).Type = 0 Then
+                    If 計算条件.オリフィス(1).Type = Class1.矩形オリフィス Then
                         TopOrQo = CType(BotmOr_C2 * BotmOr_BL * ((水位 - BotmOr_HL) ^ 1.5), Single)
                     Else '円形の時
                         Dim bA As Single = 円形通水断面計算(BotmOr_HL, BotmOr_Φ, 水位)
                         TopOrQo = CType(BotmOr_C2 * bA * (((水位 - BotmOr_HL) ^ 1.5) / (水位 - BotmOr_HL)), Single)
                     End If
-                Case 2
+                Case Class1.水位範囲Mid
                     Dim h1, f1, h2, f2, FLine As Double
-                    If 計算条件.オリフィス(1).Type = 0 Then '矩形の時
+                    If 計算条件.オリフィス(1).Type = Class1.矩形オリフィス Then
                         h1 = BotmOr_HL + BotmOr_DL * 1.2
                         f1 = BotmOr_C2 * BotmOr_BL * ((h1 - BotmOr_HL) ^ 1.5)
                         h2 = BotmOr_HL + BotmOr_DL * 1.8
@@ -335,16 +335,16 @@ Module Module3
 
                     FLine = (f2 - f1) / (h2 - h1)
                     TopOrQo = CType(f1 + (水位 - h1) * FLine, Single)
-                Case 3
-                    If 計算条件.オリフィス(1).Type = 0 Then '矩形の時
+                Case Class1.水位範囲Max
+                    If 計算条件.オリフィス(1).Type = Class1.矩形オリフィス Then
                         TopOrQo = CType(BotmOr_C1 * BotmOr_DL * BotmOr_BL * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_DL / 2)), Single)
                     Else ' 円形オリフィスの時
                         Dim bA As Single = 円形通水断面計算(BotmOr_HL, BotmOr_Φ, 水位)
                         TopOrQo = CType(BotmOr_C1 * bA * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_Φ / 2)), Single)
                     End If
 
-                Case 4 '洪水吐き越流部
-                    If 計算条件.オリフィス(1).Type = 0 Then '矩形の時
+                Case Class1.水位範囲Ovr '洪水吐き越流部
+                    If 計算条件.オリフィス(1).Type = Class1.矩形オリフィス Then
                         TopOrQo = CType(BotmOr_C1 * BotmOr_DL * BotmOr_BL * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_DL / 2)), Single)
                     Else ' 円形オリフィスの時
                         Dim bA As Single = 円形通水断面計算(BotmOr_HL, BotmOr_Φ, 水位)

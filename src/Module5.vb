@@ -135,13 +135,13 @@ Module Module5
                 e.Graphics.DrawString(s, font1, Brushes.Black, Printx, Printy)
 
                 Select Case 計算条件.降雨強度式.種類
-                    Case 0
+                    Case Class1.君島式
                         s = "君島式"
-                    Case 1
+                    Case Class1.タルボット式
                         s = "タルボット式"
-                    Case 2
+                    Case Class1.シャーマン式
                         s = "シャーマン式"
-                    Case 3
+                    Case Class1.久野石黒式
                         s = "久野・石黒式"
                 End Select
                 dtc = 80
@@ -151,15 +151,15 @@ Module Module5
                 e.Graphics.DrawString(s, font1, Brushes.Black, Printx, Printy)
 
                 Select Case 計算条件.降雨強度式.種類
-                    Case 0  '君島式
+                    Case Class1.君島式
                         s = "Ｒ＝" + Format(計算条件.降雨強度式.A, "#,##0.##0") + "／（ｔ＾ｎ＋"
                         s = s + Format(計算条件.降雨強度式.B, "#,##0.##0") + "）"
-                    Case 1  'ﾀﾙﾎﾞｯﾄ式
+                    Case Class1.タルボット式
                         s = "Ｒ＝" + Format(計算条件.降雨強度式.A, "#,##0.##0") + "／（ｔ＋"
                         s = s + Format(計算条件.降雨強度式.B, "#,##0.##0") + "）"
-                    Case 2  'ｼｬｰﾏﾝ式
+                    Case Class1.シャーマン式
                         s = "Ｒ＝" + Format(計算条件.降雨強度式.A, "#,##0.##0") + "／ｔ＾ｎ"
-                    Case 3  '久野・石黒式
+                    Case Class1.久野石黒式
                         s = "Ｒ＝" + Format(計算条件.降雨強度式.A, "#,##0.##0") + "／（√ｔ＋"
                         s = s + Format(計算条件.降雨強度式.B, "#,##0.##0") + "）"
                 End Select
@@ -171,7 +171,7 @@ Module Module5
 
                 ' Only the 君島 (0) and シャーマン (2) formulas contain the exponent n, so the n note is
                 ' printed only for them.
-                If 計算条件.降雨強度式.種類 = 0 Or 計算条件.降雨強度式.種類 = 2 Then
+                If 計算条件.降雨強度式.種類 = Class1.君島式 Or 計算条件.降雨強度式.種類 = Class1.シャーマン式 Then
                     ' When n形式 is True, n is shown as the fraction n1／n2. Otherwise n1 alone is
                     ' shown.
                     If 計算条件.降雨強度式.n形式 = True Then
@@ -471,7 +471,7 @@ Module Module5
 
                 ' Type 0 is a rectangular orifice described by width and height. Any other value
                 ' is circular and described by its diameter.
-                If 計算条件.オリフィス(0).Type = 0 Then
+                If 計算条件.オリフィス(0).Type = Class1.矩形オリフィス Then
                     s = "矩形オリフィス"
                 Else
                     s = "円形オリフィス"
@@ -496,7 +496,7 @@ Module Module5
                 Printx = Printx + dtc + 250
                 e.Graphics.DrawString(s, font1, Brushes.Black, Printx, Printy, sf1)
 
-                If 計算条件.オリフィス(0).Type = 0 Then
+                If 計算条件.オリフィス(0).Type = Class1.矩形オリフィス Then
                     s = "オリフィス幅（ＢＬ）＝"
                     dtc = 100
                     Printx = e.MarginBounds.Left + dtc
@@ -571,7 +571,7 @@ Module Module5
                     font1 = New Font("ＭＳゴシック", 11)
                     e.Graphics.DrawString(s, font1, Brushes.Black, Printx, Printy)
 
-                    If 計算条件.オリフィス(1).Type = 0 Then
+                    If 計算条件.オリフィス(1).Type = Class1.矩形オリフィス Then
                         s = "矩形オリフィス"
                     Else
                         s = "円形オリフィス"
@@ -594,7 +594,7 @@ Module Module5
                     Printx = Printx + dtc + 250
                     e.Graphics.DrawString(s, font1, Brushes.Black, Printx, Printy, sf1)
 
-                    If 計算条件.オリフィス(1).Type = 0 Then
+                    If 計算条件.オリフィス(1).Type = Class1.矩形オリフィス Then
                         s = "オリフィス幅（ＢＬ）＝"
                         dtc = 100
                         Printx = e.MarginBounds.Left + dtc
