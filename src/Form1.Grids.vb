@@ -167,7 +167,7 @@ Partial Public Class Form1
 
     Private Sub 集水面積GrdVw_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles 集水面積GrdVw.CellValueChanged
 
-        Dim 行数 As Short = CShort(集水面積GrdVw.CurrentCell.RowIndex)
+        Dim 行数 As Short = 集水面積GrdVw.CurrentCell.RowIndex
 
         Try
 
@@ -214,7 +214,7 @@ Partial Public Class Form1
 
     Private Sub 池形状GrdVw_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles 池形状GrdVw.CellValueChanged
 
-        Dim 行数 As Short = CShort(池形状GrdVw.CurrentCell.RowIndex)
+        Dim 行数 As Short = 池形状GrdVw.CurrentCell.RowIndex
 
         Try
 

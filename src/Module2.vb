@@ -11,7 +11,7 @@ Module Module2
         Dim 仮流入() As Class1.流入量形
         Dim 計算回数 As Int16
 
-        計算回数 = CType((計算条件.降雨条件.降雨継続時間 * (60 / 計算条件.降雨条件.計算時間間隔)) + 1, Int16)
+        計算回数 = (計算条件.降雨条件.降雨継続時間 * (60 / 計算条件.降雨条件.計算時間間隔)) + 1
         ReDim 仮流入(計算回数)
         ReDim 計算結果.流入量(計算回数)
         Dim cnt As Int16 = 0
@@ -22,45 +22,45 @@ Module Module2
             Do Until cnt >= 計算回数
                 cnt += 1
                 Dim sRf As Single
-                仮流入(cnt).RTime = CType((cnt * 計算条件.降雨条件.計算時間間隔), Short)
-                仮流入(cnt).RHour = CType(仮流入(cnt).RTime \ 60, Int16)
-                仮流入(cnt).RMine = CType((仮流入(cnt).RTime / 60 - 仮流入(cnt).RHour) * 60, Int16)
+                仮流入(cnt).RTime = cnt * 計算条件.降雨条件.計算時間間隔
+                仮流入(cnt).RHour = 仮流入(cnt).RTime \ 60
+                仮流入(cnt).RMine = (仮流入(cnt).RTime / 60 - 仮流入(cnt).RHour) * 60
                 ' The last index only gets its time, so the hydrograph ends with zero inflow.
                 ' Index 0 is never filled and also stays zero. Qo is Ri·C·A/360, since 0.00277… is
                 ' 1/360.
                 If cnt <= (計算回数 - 1) Then
-                    sRf = CType(計算条件.降雨強度式.A / (仮流入(cnt).RTime ^ n + 計算条件.降雨強度式.B), Single)
+                    sRf = 計算条件.降雨強度式.A / (仮流入(cnt).RTime ^ n + 計算条件.降雨強度式.B)
                     sRf = sRf * (仮流入(cnt).RTime / 計算条件.降雨条件.計算時間間隔)
                     ' The earlier cumulative depth is subtracted, so Ri is the rainfall of this
                     ' step alone: (I(t)·t − I(t−dt)·(t−dt)) / dt. The check skips only B = 0 at
                     ' the first step, where A / (0^n + 0) would divide by zero. Otherwise at t =
                     ' dt the subtracted term is zero anyway.
                     If 計算条件.降雨強度式.B <> 0 Or (仮流入(cnt).RTime - 計算条件.降雨条件.計算時間間隔) > 0 Then
-                        sRf = sRf - ((計算条件.降雨強度式.A / ((CType((仮流入(cnt).RTime - 計算条件.降雨条件.計算時間間隔), Short) ^ n) + 計算条件.降雨強度式.B)) * (CType((仮流入(cnt).RTime - 計算条件.降雨条件.計算時間間隔), Short) / 計算条件.降雨条件.計算時間間隔))
+                        sRf = sRf - ((計算条件.降雨強度式.A / (((仮流入(cnt).RTime - 計算条件.降雨条件.計算時間間隔) ^ n) + 計算条件.降雨強度式.B)) * ((仮流入(cnt).RTime - 計算条件.降雨条件.計算時間間隔) / 計算条件.降雨条件.計算時間間隔))
                     End If
-                    仮流入(cnt).Ri = CType(sRf * 計算条件.降雨強度式.補正, Single)
-                    仮流入(cnt).R = CType(仮流入(cnt).Ri / (60 / 計算条件.降雨条件.計算時間間隔), Single)
-                    仮流入(cnt).Qo = CType(0.002777777777777778 * 仮流入(cnt).Ri * 平均流出係数.AVG * 平均流出係数.ΣA, Single)
+                    仮流入(cnt).Ri = sRf * 計算条件.降雨強度式.補正
+                    仮流入(cnt).R = 仮流入(cnt).Ri / (60 / 計算条件.降雨条件.計算時間間隔)
+                    仮流入(cnt).Qo = 0.002777777777777778 * 仮流入(cnt).Ri * 平均流出係数.AVG * 平均流出係数.ΣA
                 End If
             Loop
         Else
             Do Until cnt >= 計算回数
                 cnt += 1
                 Dim sRf As Single
-                仮流入(cnt).RTime = CType((cnt * 計算条件.降雨条件.計算時間間隔), Short)
-                仮流入(cnt).RHour = CType(仮流入(cnt).RTime \ 60, Int16)
-                仮流入(cnt).RMine = CType((仮流入(cnt).RTime / 60 - 仮流入(cnt).RHour) * 60, Int16)
+                仮流入(cnt).RTime = cnt * 計算条件.降雨条件.計算時間間隔
+                仮流入(cnt).RHour = 仮流入(cnt).RTime \ 60
+                仮流入(cnt).RMine = (仮流入(cnt).RTime / 60 - 仮流入(cnt).RHour) * 60
                 If cnt <= (計算回数 - 1) Then
                     ' This formula takes time in hours, so minutes are divided by 60. The
                     ' short-duration branch uses minutes directly.
-                    sRf = CType(計算条件.降雨強度式.A / ((仮流入(cnt).RTime / 60) ^ n + 計算条件.降雨強度式.B), Single)
-                    sRf = sRf * (CType(仮流入(cnt).RTime, Short) / 計算条件.降雨条件.計算時間間隔)
+                    sRf = 計算条件.降雨強度式.A / ((仮流入(cnt).RTime / 60) ^ n + 計算条件.降雨強度式.B)
+                    sRf = sRf * (仮流入(cnt).RTime / 計算条件.降雨条件.計算時間間隔)
                     If 計算条件.降雨強度式.B <> 0 Or ((仮流入(cnt).RTime - 計算条件.降雨条件.計算時間間隔) > 0) Then
-                        sRf = sRf - ((計算条件.降雨強度式.A / (((CType((仮流入(cnt).RTime - 計算条件.降雨条件.計算時間間隔), Short) / 60) ^ n) + 計算条件.降雨強度式.B)) * (CType((仮流入(cnt).RTime - 計算条件.降雨条件.計算時間間隔), Short) / 計算条件.降雨条件.計算時間間隔))
+                        sRf = sRf - ((計算条件.降雨強度式.A / ((((仮流入(cnt).RTime - 計算条件.降雨条件.計算時間間隔) / 60) ^ n) + 計算条件.降雨強度式.B)) * ((仮流入(cnt).RTime - 計算条件.降雨条件.計算時間間隔) / 計算条件.降雨条件.計算時間間隔))
                     End If
-                    仮流入(cnt).Ri = CType(sRf * 計算条件.降雨強度式.補正, Single)
-                    仮流入(cnt).R = CType(仮流入(cnt).Ri / (60 / 計算条件.降雨条件.計算時間間隔), Single)
-                    仮流入(cnt).Qo = CType(0.002777777777777778 * 仮流入(cnt).Ri * 平均流出係数.AVG * 平均流出係数.ΣA, Single)
+                    仮流入(cnt).Ri = sRf * 計算条件.降雨強度式.補正
+                    仮流入(cnt).R = 仮流入(cnt).Ri / (60 / 計算条件.降雨条件.計算時間間隔)
+                    仮流入(cnt).Qo = 0.002777777777777778 * 仮流入(cnt).Ri * 平均流出係数.AVG * 平均流出係数.ΣA
                 End If
             Loop
         End If
@@ -140,7 +140,7 @@ Module Module2
                 ' After the middle, steps alternate right then left. With 計算回数 = 12 the middle is
                 ' 6: steps 2, 4, …, 12 go to 7–12 and steps 3, 5, …, 11 go to 5–1, and index 0
                 ' stays zero.
-                cntRvs = CType(計算回数 \ 2, Int16)
+                cntRvs = 計算回数 \ 2
                 Dim cntFwd As Int16 = cntRvs
                 Dim 左右交互フラグ As Boolean = False
                 計算結果.流入量(cntRvs).Ri = 仮流入(cnt).Ri

@@ -61,14 +61,14 @@ Module Module3
                         池形状table.Rows(cnt).Item(3) = Vts
                         H_Flg = 1
                         計算結果.池容量.容量(icnt).idx = icnt + 1
-                        計算結果.池容量.容量(icnt).BotmH = CType(池形状table.Rows(cnt - 1).Item(1), Single)
-                        計算結果.池容量.容量(icnt).TopH = CType(池形状table.Rows(cnt).Item(1), Single)
+                        計算結果.池容量.容量(icnt).BotmH = 池形状table.Rows(cnt - 1).Item(1)
+                        計算結果.池容量.容量(icnt).TopH = 池形状table.Rows(cnt).Item(1)
                         計算結果.池容量.容量(icnt).H = H
                         計算結果.池容量.容量(icnt).BotmA = AB
                         計算結果.池容量.容量(icnt).TopA = AT
                         計算結果.池容量.容量(icnt).Vol = Vts
                         計算結果.池容量.ΣVol = Vts
-                        計算結果.池容量.icnt = CType(icnt + 1, Int16)
+                        計算結果.池容量.icnt = icnt + 1
                         icnt = icnt + 1
                     Else
                         ' A repeated elevation adds no volume and no segment. A rising row resets
@@ -112,7 +112,7 @@ Module Module3
         wH = 計算条件.オリフィス(0).HL '下段オリフィスの高さ
         ' Counts level steps from the lower orifice invert to the top of the last pond row, with
         ' the pitch in mm. Top 12.0, HL 10.0 and pitch 10 give 200 steps, indices 0 to 200.
-        nKeta = CType(((計算条件.池形状(ListCnt - 1).H) - wH) / (水位上昇Pit / 1000), Integer)
+        nKeta = ((計算条件.池形状(ListCnt - 1).H) - wH) / (水位上昇Pit / 1000)
         ReDim 計算結果.放流特性(nKeta)
 
         cnt = 0
@@ -240,11 +240,11 @@ Module Module3
                 KoQo = 0
             Case Class1.水位範囲Min 'h1<h<=h1+0.2dl
                 If 計算条件.オリフィス(0).Type = Class1.矩形オリフィス Then
-                    BotmOrQo = CType(BotmOr_C2 * BotmOr_BL * ((水位 - BotmOr_HL) ^ 1.5), Single)
+                    BotmOrQo = BotmOr_C2 * BotmOr_BL * ((水位 - BotmOr_HL) ^ 1.5)
                 Else ' 円形の時
                     Dim bA As Single = 円形通水断面計算(BotmOr_HL, BotmOr_Φ, 水位)
                     ' h^1.5 / h equals √h, so this is C2·a·√h with a as the wetted circular area.
-                    BotmOrQo = CType(BotmOr_C2 * bA * (((水位 - BotmOr_HL) ^ 1.5) / (水位 - BotmOr_HL)), Single)
+                    BotmOrQo = BotmOr_C2 * bA * (((水位 - BotmOr_HL) ^ 1.5) / (水位 - BotmOr_HL))
                 End If
                 KoQo = 0
             Case Class1.水位範囲Mid 'h1+0.2dl<h<h1+0.8dl
@@ -265,31 +265,31 @@ Module Module3
 
                 ' Linear interpolation between f1 at h1 and f2 at h2.
                 FLine = (f2 - f1) / (h2 - h1)
-                BotmOrQo = CType(f1 + (水位 - h1) * FLine, Single)
+                BotmOrQo = f1 + (水位 - h1) * FLine
                 KoQo = 0
             Case Class1.水位範囲Max 'h1 + 0.8dl <= h <= Hwl
                 If 計算条件.オリフィス(0).Type = Class1.矩形オリフィス Then
                     ' Orifice flow, with the head measured to the opening centre HL + DL/2. For B
                     ' 0.5, D 0.3, C1 0.6, HL 10 and level 11: 0.6 × 0.3 × 0.5 × √(19.6 × 0.85) ≈
                     ' 0.367.
-                    BotmOrQo = CType(BotmOr_C1 * BotmOr_DL * BotmOr_BL * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_DL / 2)), Single)
+                    BotmOrQo = BotmOr_C1 * BotmOr_DL * BotmOr_BL * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_DL / 2))
                 Else ' 円形オリフィスの時
                     Dim bA As Single = 円形通水断面計算(BotmOr_HL, BotmOr_Φ, 水位)
-                    BotmOrQo = CType(BotmOr_C1 * bA * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_Φ / 2)), Single)
+                    BotmOrQo = BotmOr_C1 * bA * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_Φ / 2))
                 End If
 
                 KoQo = 0
             Case Class1.水位範囲Ovr '洪水吐き越流部での計算(下部)
                 If 計算条件.オリフィス(0).Type = Class1.矩形オリフィス Then
-                    BotmOrQo = CType(BotmOr_C1 * BotmOr_DL * BotmOr_BL * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_DL / 2)), Single)
+                    BotmOrQo = BotmOr_C1 * BotmOr_DL * BotmOr_BL * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_DL / 2))
                 Else ' 円形オリフィスの時
                     Dim bA As Single = 円形通水断面計算(BotmOr_HL, BotmOr_Φ, 水位)
-                    BotmOrQo = CType(BotmOr_C1 * bA * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_Φ / 2)), Single)
+                    BotmOrQo = BotmOr_C1 * bA * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_Φ / 2))
                 End If
 
                 ' Spillway overflow C3·B·(h − HWL)^1.5 is only added through the lower orifice's
                 ' band.
-                KoQo = CType(KouC3 * KoA * ((水位 - 計算条件.洪水吐.HWL) ^ 1.5), Single)
+                KoQo = KouC3 * KoA * ((水位 - 計算条件.洪水吐.HWL) ^ 1.5)
         End Select
 
         If 計算条件.UperOriflg = True Then
@@ -312,10 +312,10 @@ Module Module3
                 Case Class1.水位範囲Min '矩形の時
 
                     If 計算条件.オリフィス(1).Type = Class1.矩形オリフィス Then
-                        TopOrQo = CType(BotmOr_C2 * BotmOr_BL * ((水位 - BotmOr_HL) ^ 1.5), Single)
+                        TopOrQo = BotmOr_C2 * BotmOr_BL * ((水位 - BotmOr_HL) ^ 1.5)
                     Else '円形の時
                         Dim bA As Single = 円形通水断面計算(BotmOr_HL, BotmOr_Φ, 水位)
-                        TopOrQo = CType(BotmOr_C2 * bA * (((水位 - BotmOr_HL) ^ 1.5) / (水位 - BotmOr_HL)), Single)
+                        TopOrQo = BotmOr_C2 * bA * (((水位 - BotmOr_HL) ^ 1.5) / (水位 - BotmOr_HL))
                     End If
                 Case Class1.水位範囲Mid
                     Dim h1, f1, h2, f2, FLine As Double
@@ -334,21 +334,21 @@ Module Module3
                     End If
 
                     FLine = (f2 - f1) / (h2 - h1)
-                    TopOrQo = CType(f1 + (水位 - h1) * FLine, Single)
+                    TopOrQo = f1 + (水位 - h1) * FLine
                 Case Class1.水位範囲Max
                     If 計算条件.オリフィス(1).Type = Class1.矩形オリフィス Then
-                        TopOrQo = CType(BotmOr_C1 * BotmOr_DL * BotmOr_BL * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_DL / 2)), Single)
+                        TopOrQo = BotmOr_C1 * BotmOr_DL * BotmOr_BL * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_DL / 2))
                     Else ' 円形オリフィスの時
                         Dim bA As Single = 円形通水断面計算(BotmOr_HL, BotmOr_Φ, 水位)
-                        TopOrQo = CType(BotmOr_C1 * bA * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_Φ / 2)), Single)
+                        TopOrQo = BotmOr_C1 * bA * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_Φ / 2))
                     End If
 
                 Case Class1.水位範囲Ovr '洪水吐き越流部
                     If 計算条件.オリフィス(1).Type = Class1.矩形オリフィス Then
-                        TopOrQo = CType(BotmOr_C1 * BotmOr_DL * BotmOr_BL * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_DL / 2)), Single)
+                        TopOrQo = BotmOr_C1 * BotmOr_DL * BotmOr_BL * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_DL / 2))
                     Else ' 円形オリフィスの時
                         Dim bA As Single = 円形通水断面計算(BotmOr_HL, BotmOr_Φ, 水位)
-                        TopOrQo = CType(BotmOr_C1 * bA * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_Φ / 2)), Single)
+                        TopOrQo = BotmOr_C1 * bA * Math.Sqrt(g * (水位 - BotmOr_HL - BotmOr_Φ / 2))
                     End If
 
             End Select
@@ -387,25 +387,25 @@ Module Module3
             Case Is < 半径
                 マリ高1 = 半径 - マリ高
                 角度s = System.Math.Asin(マリ高1 / 半径) '→弧度法で求められるので変換
-                角度r = CType((PI - (角度s * 2)), Single)
-                弦長 = CType((マリ高1 / System.Math.Tan(角度s)) * 2, Single) '通常の2分の1の変わりないと面積オーバー
-                AB2 = CType(((半径 ^ 2) * PI * 角度r) / (2 * PI), Single)
+                角度r = PI - (角度s * 2)
+                弦長 = (マリ高1 / System.Math.Tan(角度s)) * 2 '通常の2分の1の変わりないと面積オーバー
+                AB2 = ((半径 ^ 2) * PI * 角度r) / (2 * PI)
                 AB = AB2 - ((弦長 * マリ高1) / 2)
             Case 半径
-                AB = CType((半径 ^ 2) * PI / 2, Single)
+                AB = (半径 ^ 2) * PI / 2
             Case Is < φ
                 マリ高1 = マリ高 - 半径
                 角度s = System.Math.Asin(マリ高1 / 半径) '→弧度法で求められるので変換
-                角度r = CType((PI - (角度s * 2)), Single)
-                弦長 = CType((マリ高1 / System.Math.Tan(角度s)) * 2, Single) '通常の2分の1の変わりないと面積オーバー
-                AB2 = CType(((半径 ^ 2) * PI * 角度r) / (2 * PI) - ((弦長 * マリ高1) / 2), Single)
+                角度r = PI - (角度s * 2)
+                弦長 = (マリ高1 / System.Math.Tan(角度s)) * 2 '通常の2分の1の変わりないと面積オーバー
+                AB2 = ((半径 ^ 2) * PI * 角度r) / (2 * PI) - ((弦長 * マリ高1) / 2)
                 ' Between the radius and the diameter, the area is the full circle minus the dry
                 ' segment above the water.
-                AB = CType((半径 ^ 2) * PI - AB2, Single)
+                AB = (半径 ^ 2) * PI - AB2
             Case Is <= CType(φ * 1.2#, Single)
-                AB = CType((半径 ^ 2) * PI * (マリ高 / φ), Single)
+                AB = (半径 ^ 2) * PI * (マリ高 / φ)
             Case Else
-                AB = CType((半径 ^ 2) * PI, Single)
+                AB = (半径 ^ 2) * PI
 
         End Select
         Return AB
