@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 Partial Public Class Form1
 
     ' テーブルの定義　集水Table

@@ -1,4 +1,3 @@
-Imports System.IO
 Module Module1
 
     ''' <summary>
