@@ -1747,10 +1747,10 @@ Module Module5
                 Call Yaxisset(計算結果.流入量(計算結果.MaxIdx.QinMaxidx).R, ymax, yline)
 
                 Dim kijun As Double
-                Dim sheild As Single
+                Dim 縮尺 As Single
                 ' Units per mm of rainfall R. With ymax = 100 this is 350 / 100 = 3.5, so 40 mm plots
                 ' 140 units below the top edge.
-                sheild = 350 / ymax
+                縮尺 = 350 / ymax
                 kijun = yline
 
                 Dim lp2 As New Pen(Color.Black, 0.5)
@@ -1768,8 +1768,8 @@ Module Module5
 
                     PrDatx1 = e.MarginBounds.Left + 100
                     PrDatx2 = e.MarginBounds.Left + 650
-                    PrDaty1 = e.MarginBounds.Top + 100 + kijun * sheild
-                    PrDaty2 = e.MarginBounds.Top + 100 + kijun * sheild
+                    PrDaty1 = e.MarginBounds.Top + 100 + kijun * 縮尺
+                    PrDaty2 = e.MarginBounds.Top + 100 + kijun * 縮尺
                     e.Graphics.DrawLine(lp2, PrDatx1, PrDaty1, PrDatx2, PrDaty2)
                     s = Format(kijun, "#,##0.##0") & " mm"
                     e.Graphics.DrawString(s, font1, Brushes.Black, PrDatx1, PrDaty1 - font1.GetHeight(e.Graphics) / 2, sf1)
@@ -1803,9 +1803,9 @@ Module Module5
                 ' are read.
                 Do While i2 <= Max件数
                     PrDatx1 = e.MarginBounds.Left + 100 + (i2 - 1) * k2
-                    PrDaty1 = e.MarginBounds.Top + 100 + 計算結果.流入量(i2 - 1).R * sheild
+                    PrDaty1 = e.MarginBounds.Top + 100 + 計算結果.流入量(i2 - 1).R * 縮尺
                     PrDatx2 = e.MarginBounds.Left + 100 + i2 * k2
-                    PrDaty2 = e.MarginBounds.Top + 100 + 計算結果.流入量(i2).R * sheild
+                    PrDaty2 = e.MarginBounds.Top + 100 + 計算結果.流入量(i2).R * 縮尺
                     e.Graphics.DrawLine(lp3, PrDatx1, PrDaty1, PrDatx2, PrDaty2)
                     i2 += 1
                 Loop
@@ -1859,7 +1859,7 @@ Module Module5
                     Call Yaxisset(計算結果.貯留量(計算結果.MaxIdx.QoutMaxidx).Qo, ymax, yline)
                 End If
 
-                sheild = 350 / ymax
+                縮尺 = 350 / ymax
                 kijun = yline
 
                 lp2 = New Pen(Color.Black, 0.5)
@@ -1876,8 +1876,8 @@ Module Module5
                     PrDatx1 = e.MarginBounds.Left + 100
                     PrDatx2 = e.MarginBounds.Left + 650
                     ' Gridlines are measured upward from the bottom edge.
-                    PrDaty1 = e.MarginBounds.Top + 900 - kijun * sheild
-                    PrDaty2 = e.MarginBounds.Top + 900 - kijun * sheild
+                    PrDaty1 = e.MarginBounds.Top + 900 - kijun * 縮尺
+                    PrDaty2 = e.MarginBounds.Top + 900 - kijun * 縮尺
                     e.Graphics.DrawLine(lp2, PrDatx1, PrDaty1, PrDatx2, PrDaty2)
                     s = Format(kijun, "#,##0.##0") & "m3/sec"
                     e.Graphics.DrawString(s, font1, Brushes.Black, PrDatx1, PrDaty1 - font1.GetHeight(e.Graphics) / 2, sf1)
@@ -1905,9 +1905,9 @@ Module Module5
                 k2 = 550 / Max件数
                 Do While i2 <= Max件数
                     PrDatx1 = e.MarginBounds.Left + 100 + (i2 - 1) * k2
-                    PrDaty1 = e.MarginBounds.Top + 900 - 計算結果.貯留量(i2 - 1).QIn * sheild
+                    PrDaty1 = e.MarginBounds.Top + 900 - 計算結果.貯留量(i2 - 1).QIn * 縮尺
                     PrDatx2 = e.MarginBounds.Left + 100 + i2 * k2
-                    PrDaty2 = e.MarginBounds.Top + 900 - 計算結果.貯留量(i2).QIn * sheild
+                    PrDaty2 = e.MarginBounds.Top + 900 - 計算結果.貯留量(i2).QIn * 縮尺
                     e.Graphics.DrawLine(lp5, PrDatx1, PrDaty1, PrDatx2, PrDaty2)
                     i2 += 1
                 Loop
@@ -1919,15 +1919,15 @@ Module Module5
                 s = "流入量"
                 e.Graphics.DrawString(s, font1, Brushes.Black, PrDatx2, PrDaty2 - font1.GetHeight(e.Graphics) / 2)
 
-                ' The outflow curve shares the inflow curve's scale sheild and x spacing, so the
+                ' The outflow curve shares the inflow curve's scale 縮尺 and x spacing, so the
                 ' two can be compared directly.
                 i2 = 1
                 Dim lp6 As New Pen(Color.Magenta, 1)
                 Do While i2 <= Max件数
                     PrDatx1 = e.MarginBounds.Left + 100 + (i2 - 1) * k2
-                    PrDaty1 = e.MarginBounds.Top + 900 - 計算結果.貯留量(i2 - 1).Qo * sheild
+                    PrDaty1 = e.MarginBounds.Top + 900 - 計算結果.貯留量(i2 - 1).Qo * 縮尺
                     PrDatx2 = e.MarginBounds.Left + 100 + i2 * k2
-                    PrDaty2 = e.MarginBounds.Top + 900 - 計算結果.貯留量(i2).Qo * sheild
+                    PrDaty2 = e.MarginBounds.Top + 900 - 計算結果.貯留量(i2).Qo * 縮尺
                     e.Graphics.DrawLine(lp6, PrDatx1, PrDaty1, PrDatx2, PrDaty2)
                     i2 += 1
                 Loop
@@ -2004,10 +2004,10 @@ Module Module5
                 Call Yaxisset(計算結果.貯留量(計算結果.MaxIdx.QoutMaxidx).H, ymax, yline, 計算条件.池形状(0).H)
 
                 Dim kijun As Double
-                Dim sheild As Single
+                Dim 縮尺 As Single
                 ' The level chart's baseline is the lower orifice sill HL rather than zero. With
                 ' ymax 13 and HL 10, 350 / 3 ≈ 116.7 units per metre.
-                sheild = 350 / (ymax - 計算条件.オリフィス(0).HL)
+                縮尺 = 350 / (ymax - 計算条件.オリフィス(0).HL)
                 kijun = yline
 
                 Dim lp2 As New Pen(Color.Black, 0.5)
@@ -2026,8 +2026,8 @@ Module Module5
                     If kijun > 計算条件.オリフィス(0).HL Then
                         PrDatx1 = e.MarginBounds.Left + 100
                         PrDatx2 = e.MarginBounds.Left + 650
-                        PrDaty1 = e.MarginBounds.Top + 430 - (kijun - 計算条件.オリフィス(0).HL) * sheild
-                        PrDaty2 = e.MarginBounds.Top + 430 - (kijun - 計算条件.オリフィス(0).HL) * sheild
+                        PrDaty1 = e.MarginBounds.Top + 430 - (kijun - 計算条件.オリフィス(0).HL) * 縮尺
+                        PrDaty2 = e.MarginBounds.Top + 430 - (kijun - 計算条件.オリフィス(0).HL) * 縮尺
                         e.Graphics.DrawLine(lp2, PrDatx1, PrDaty1, PrDatx2, PrDaty2)
                         s = Format(kijun, "#,##0.##0") & " m"
                         e.Graphics.DrawString(s, font1, Brushes.Black, PrDatx1, PrDaty1 - font1.GetHeight(e.Graphics) / 2, sf1)
@@ -2057,9 +2057,9 @@ Module Module5
                     PrDatx1 = e.MarginBounds.Left + 100 + (i2 - 1) * k2
                     ' Levels are plotted as height above HL. A level below HL would plot below the
                     ' baseline at 430.
-                    PrDaty1 = e.MarginBounds.Top + 430 - (計算結果.貯留量(i2 - 1).H - 計算条件.オリフィス(0).HL) * sheild
+                    PrDaty1 = e.MarginBounds.Top + 430 - (計算結果.貯留量(i2 - 1).H - 計算条件.オリフィス(0).HL) * 縮尺
                     PrDatx2 = e.MarginBounds.Left + 100 + i2 * k2
-                    PrDaty2 = e.MarginBounds.Top + 430 - (計算結果.貯留量(i2).H - 計算条件.オリフィス(0).HL) * sheild
+                    PrDaty2 = e.MarginBounds.Top + 430 - (計算結果.貯留量(i2).H - 計算条件.オリフィス(0).HL) * 縮尺
                     e.Graphics.DrawLine(lp3, PrDatx1, PrDaty1, PrDatx2, PrDaty2)
                     i2 += 1
                 Loop
@@ -2106,7 +2106,7 @@ Module Module5
                 Call Yaxisset(計算結果.貯留量(計算結果.MaxIdx.QoutMaxidx).Vol, ymax, yline)
 
                 ' Zero volume sits on the bottom edge at 900, as in the hydrograph chart.
-                sheild = 350 / ymax
+                縮尺 = 350 / ymax
                 kijun = yline
 
                 lp2 = New Pen(Color.Black, 0.5)
@@ -2122,8 +2122,8 @@ Module Module5
                 Do While kijun <= ymax
                     PrDatx1 = e.MarginBounds.Left + 100
                     PrDatx2 = e.MarginBounds.Left + 650
-                    PrDaty1 = e.MarginBounds.Top + 900 - kijun * sheild
-                    PrDaty2 = e.MarginBounds.Top + 900 - kijun * sheild
+                    PrDaty1 = e.MarginBounds.Top + 900 - kijun * 縮尺
+                    PrDaty2 = e.MarginBounds.Top + 900 - kijun * 縮尺
                     e.Graphics.DrawLine(lp2, PrDatx1, PrDaty1, PrDatx2, PrDaty2)
                     s = Format(kijun, "#,##0.##0") & "m3"
                     e.Graphics.DrawString(s, font1, Brushes.Black, PrDatx1, PrDaty1 - font1.GetHeight(e.Graphics) / 2, sf1)
@@ -2149,9 +2149,9 @@ Module Module5
                 k2 = 550 / Max件数
                 Do While i2 <= Max件数
                     PrDatx1 = e.MarginBounds.Left + 100 + (i2 - 1) * k2
-                    PrDaty1 = e.MarginBounds.Top + 900 - 計算結果.貯留量(i2 - 1).Vol * sheild
+                    PrDaty1 = e.MarginBounds.Top + 900 - 計算結果.貯留量(i2 - 1).Vol * 縮尺
                     PrDatx2 = e.MarginBounds.Left + 100 + i2 * k2
-                    PrDaty2 = e.MarginBounds.Top + 900 - 計算結果.貯留量(i2).Vol * sheild
+                    PrDaty2 = e.MarginBounds.Top + 900 - 計算結果.貯留量(i2).Vol * 縮尺
                     e.Graphics.DrawLine(lp3, PrDatx1, PrDaty1, PrDatx2, PrDaty2)
                     i2 += 1
                 Loop
