@@ -20,59 +20,59 @@ Partial Public Class Form1
         '画面表示
         ' 降雨強度補正NumBtn
         降雨強度補正NumBtn.DecimalPlaces = 2
-        降雨強度補正NumBtn.Maximum = 2.00999999046326D
-        降雨強度補正NumBtn.Minimum = 0.0900000035762787D
-        降雨強度補正NumBtn.Increment = 0.00999999977648258D
+        降雨強度補正NumBtn.Maximum = Class1.降雨強度補正Max + Class1.降雨強度補正増減値
+        降雨強度補正NumBtn.Minimum = Class1.降雨強度補正Min - Class1.降雨強度補正増減値
+        降雨強度補正NumBtn.Increment = Class1.降雨強度補正増減値
 
         '降雨継続時間NumBtn
-        降雨継続時間NumBtn.Maximum = 49
-        降雨継続時間NumBtn.Minimum = 0
-        降雨継続時間NumBtn.Value = 24
+        降雨継続時間NumBtn.Maximum = Class1.降雨継続時間Max + 1
+        降雨継続時間NumBtn.Minimum = Class1.降雨継続時間Min - 1
+        降雨継続時間NumBtn.Value = Class1.降雨継続時間Def
 
         ' 計算時間間隔NumBtn
-        計算時間間隔NumBtn.Maximum = 61
-        計算時間間隔NumBtn.Minimum = 0
-        計算時間間隔NumBtn.Value = 10
+        計算時間間隔NumBtn.Maximum = Class1.計算時間間隔Max + 1
+        計算時間間隔NumBtn.Minimum = Class1.計算時間間隔Min - 1
+        計算時間間隔NumBtn.Value = Class1.計算時間間隔初期値
 
         ' 計算打切時間NumBtn
-        計算打切時間NumBtn.Maximum = 73
-        計算打切時間NumBtn.Minimum = 0
-        計算打切時間NumBtn.Value = 24
+        計算打切時間NumBtn.Maximum = Class1.計算打切時間Max + 1
+        計算打切時間NumBtn.Minimum = Class1.計算打切時間Min - 1
+        計算打切時間NumBtn.Value = Class1.計算打切時間Def
 
         ' 下流量係数C1NumBtn
-        下流量係数C1NumBtn.Maximum = 0.959999978542328D
-        下流量係数C1NumBtn.Minimum = 0.590000033378601D
-        下流量係数C1NumBtn.Increment = 0.00999999977648258D
+        下流量係数C1NumBtn.Maximum = Class1.流量係数C1Max + Class1.流量係数増減値
+        下流量係数C1NumBtn.Minimum = Class1.流量係数C1min - Class1.流量係数増減値
+        下流量係数C1NumBtn.Increment = Class1.流量係数増減値
 
         ' 下流量係数C2NumBtn
-        下流量係数C2NumBtn.Maximum = 2.50999999046326D
-        下流量係数C2NumBtn.Minimum = 1.69000005722046D
-        下流量係数C2NumBtn.Increment = 0.00999999977648258D
+        下流量係数C2NumBtn.Maximum = Class1.流量係数C2Max + Class1.流量係数増減値
+        下流量係数C2NumBtn.Minimum = Class1.流量係数C2min - Class1.流量係数増減値
+        下流量係数C2NumBtn.Increment = Class1.流量係数増減値
 
         ' 上流量係数C1NumBtn
-        上流量係数C1NumBtn.Maximum = 0.959999978542328D
-        上流量係数C1NumBtn.Minimum = 0.590000033378601D
-        上流量係数C1NumBtn.Increment = 0.00999999977648258D
+        上流量係数C1NumBtn.Maximum = Class1.流量係数C1Max + Class1.流量係数増減値
+        上流量係数C1NumBtn.Minimum = Class1.流量係数C1min - Class1.流量係数増減値
+        上流量係数C1NumBtn.Increment = Class1.流量係数増減値
 
         ' 上流量係数C2NumBtn
-        上流量係数C2NumBtn.Maximum = 2.50999999046326D
-        上流量係数C2NumBtn.Minimum = 1.69000005722046D
-        上流量係数C2NumBtn.Increment = 0.00999999977648258D
+        上流量係数C2NumBtn.Maximum = Class1.流量係数C2Max + Class1.流量係数増減値
+        上流量係数C2NumBtn.Minimum = Class1.流量係数C2min - Class1.流量係数増減値
+        上流量係数C2NumBtn.Increment = Class1.流量係数増減値
 
         ' 流量係数C3NumBtn
-        流量係数C3NumBtn.Maximum = 2.50999999046326D
-        流量係数C3NumBtn.Minimum = 1.69000005722046D
-        流量係数C3NumBtn.Increment = 0.00999999977648258D
+        流量係数C3NumBtn.Maximum = Class1.流量係数C3Max + Class1.流量係数増減値
+        流量係数C3NumBtn.Minimum = Class1.流量係数C3min - Class1.流量係数増減値
+        流量係数C3NumBtn.Increment = Class1.流量係数増減値
 
         ' 水位上昇NumBtn
-        水位上昇NumBtn.Maximum = 10.1000003814697D
-        水位上昇NumBtn.Minimum = 0.899999976158142D
-        水位上昇NumBtn.Increment = 0.100000001490116D
+        水位上昇NumBtn.Maximum = Class1.水位上昇Max + Class1.水位上昇ピッチ増減値
+        水位上昇NumBtn.Minimum = Class1.水位上昇Min - Class1.水位上昇ピッチ増減値
+        水位上昇NumBtn.Increment = Class1.水位上昇ピッチ増減値
 
         ' 水位許容誤差NumBtn
-        水位許容誤差NumBtn.Maximum = 10.1000003814697D
-        水位許容誤差NumBtn.Minimum = 0
-        水位許容誤差NumBtn.Increment = 0.100000001490116D
+        水位許容誤差NumBtn.Maximum = Class1.許容誤差Max + Class1.許容誤差増減値
+        水位許容誤差NumBtn.Minimum = Class1.許容誤差Min - Class1.許容誤差増減値
+        水位許容誤差NumBtn.Increment = Class1.許容誤差増減値
 
         'オリフィス形状を定義
         下オリフィス形状CmbBox.Items.Add("矩形")

@@ -138,12 +138,12 @@ Partial Public Class Form1
         End With
 
         With 降雨継続時間NumBtn
-            If .Value < 1 Then
+            If .Value < Class1.降雨継続時間Min Then
                 MsgBox("降雨継続時間が最小時間未満になっています。")
                 TabControl1.SelectedIndex = 0
                 降雨継続時間NumBtn.Focus()
                 Return False
-            ElseIf .Value > 48 Then
+            ElseIf .Value > Class1.降雨継続時間Max Then
                 MsgBox("降雨継続時間が最大時間より大きくになっています。")
                 TabControl1.SelectedIndex = 0
                 降雨継続時間NumBtn.Focus()
@@ -151,12 +151,12 @@ Partial Public Class Form1
             End If
         End With
         With 計算時間間隔NumBtn
-            If .Value < 1 Then
+            If .Value < Class1.計算時間間隔Min Then
                 MsgBox("計算時間間隔が最小間隔未満になっています。")
                 TabControl1.SelectedIndex = 0
                 計算時間間隔NumBtn.Focus()
                 Return False
-            ElseIf .Value > 60 Then
+            ElseIf .Value > Class1.計算時間間隔Max Then
                 MsgBox("計算時間間隔が最大間隔より大きくになっています。")
                 TabControl1.SelectedIndex = 0
                 計算時間間隔NumBtn.Focus()
@@ -165,12 +165,12 @@ Partial Public Class Form1
         End With
 
         With 計算打切時間NumBtn
-            If .Value < 1 Then
+            If .Value < Class1.計算打切時間Min Then
                 MsgBox("計算打切り時間が最小時間未満になっています。")
                 TabControl1.SelectedIndex = 0
                 計算打切時間NumBtn.Focus()
                 Return False
-            ElseIf .Value > 72 Then
+            ElseIf .Value > Class1.計算打切時間Max Then
                 MsgBox("計算打切り時間が最大時間より大きくになっています。")
                 TabControl1.SelectedIndex = 0
                 計算打切時間NumBtn.Focus()
