@@ -308,16 +308,13 @@ Partial Public Class Form1
         If DataCheck() = True Then
             'ウィンドウ上に描画されたデータをデータセットに取り込み
             Dataset(False)
-            Dim SaveDlgflg As Boolean
             If String.IsNullOrEmpty(Filename) Then
                 SaveFileDialog1.Filter = Class1.拡張子
-                SaveDlgflg = False
                 If SaveFileDialog1.ShowDialog() <> DialogResult.Cancel Then
-                    BinaryWrite(計算条件, SaveFileDialog1.FileName, SaveDlgflg)
+                    BinaryWrite(計算条件, SaveFileDialog1.FileName, False)
                 End If
             Else
-                SaveDlgflg = False
-                BinaryWrite(計算条件, Filename, SaveDlgflg)
+                BinaryWrite(計算条件, Filename, False)
             End If
         End If
     End Sub
@@ -327,10 +324,8 @@ Partial Public Class Form1
             'ウィンドウ上に描画されたデータをデータセットに取り込み
             Dataset(False)
             SaveFileDialog1.Filter = Class1.拡張子
-            Dim SaveDlgflg As Boolean = True
             If SaveFileDialog1.ShowDialog() <> DialogResult.Cancel Then
-                SaveDlgflg = False
-                BinaryWrite(計算条件, SaveFileDialog1.FileName, SaveDlgflg)
+                BinaryWrite(計算条件, SaveFileDialog1.FileName, False)
             End If
         End If
     End Sub
