@@ -1,5 +1,4 @@
 Imports System.Drawing.Drawing2D
-Imports System.Math
 
 ''' <summary>
 ''' All print state lives in module fields because the print framework calls PrintDocset once per
